@@ -44,4 +44,21 @@ Public Class ClassDB
         End Try
     End Function
 
+    ''' <summary>
+    ''' Runs the query on DB's own command, so it joins DB's open transaction. rMsg ends as "" on
+    ''' success and as the error text on failure, with an empty table returned.
+    ''' </summary>
+    Public Function GetDataTable(ByRef DB As ClassDB, ByVal strSql As String, ByRef rMsg As String) As DataTable
+        Dim dt As New DataTable
+        Try
+            DB.objCmd.CommandText = strSql
+            DB.objAdapt.SelectCommand = DB.objCmd
+            DB.objAdapt.Fill(dt)
+            rMsg = ""
+        Catch ex As Exception
+            rMsg = ex.Message
+        End Try
+        Return dt
+    End Function
+
 End Class

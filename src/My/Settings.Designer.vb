@@ -42,6 +42,78 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Provider=SQLOLEDB;Data Source=127.0.0.1;Initial Catalog=cardhome;User ID=sa;Password=brasanor")>  _
+        Public ReadOnly Property ConnectionString() As String
+            Get
+                Return CType(Me("ConnectionString"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("MSSQL")>  _
+        Public ReadOnly Property DBType() As String
+            Get
+                Return CType(Me("DBType"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("demo")>  _
+        Public ReadOnly Property CompUser() As String
+            Get
+                Return CType(Me("CompUser"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("admin")>  _
+        Public ReadOnly Property LoginID() As String
+            Get
+                Return CType(Me("LoginID"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("/tmp/brasanor/E-INVOICE/")>  _
+        Public ReadOnly Property EINV_PATH() As String
+            Get
+                Return CType(Me("EINV_PATH"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>  _
+        Public ReadOnly Property SmtpHost() As String
+            Get
+                Return CType(Me("SmtpHost"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("2525")>  _
+        Public ReadOnly Property SmtpPort() As String
+            Get
+                Return CType(Me("SmtpPort"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("einvoice@localhost")>  _
+        Public ReadOnly Property MailFrom() As String
+            Get
+                Return CType(Me("MailFrom"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("service@localhost")>  _
+        Public ReadOnly Property MailTo() As String
+            Get
+                Return CType(Me("MailTo"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 

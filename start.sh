@@ -1,0 +1,7 @@
+#!/bin/bash
+# Starts the module as the ERP host would: ./start.sh [frmInvoce|frmInvoce00|frmInvoceC [valNext]|afrmTest|...]
+set -e
+source "$(dirname "$0")/stubs/services.sh"
+dotnet build -nologo -v q "$root/src/BRASANOR.vbproj" >/dev/null
+cd "$root/src/bin/Debug/net48"
+http_proxy=$stub_proxy exec mono BRASANOR.exe "$@"
