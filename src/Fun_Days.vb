@@ -13,7 +13,7 @@ Public Module Fun_Days
     Public PubMSCompUser As String = ""
     Public PubLoginID As String = ""
     Public titletype As Boolean = False
-    Public Cdays As String = Format(Now, "yyyy/MM/dd")
+    Public Cdays As String = FormatDay(Now, "yyyy/MM/dd")
     Public Apppath As String = System.Windows.Forms.Application.StartupPath
     Public pubhttpMain As String = ""
     Public PuC153 As String = ""
@@ -245,6 +245,15 @@ Public Module Fun_Days
     Public Function Ctime() As String
         Return FormatDay(Now, "HH:mm:ss")
     End Function
+
+    ''' <summary>
+    ''' Now as "yyyy/MM/dd HH:mm:ss", the created and changed stamps of a header.
+    ''' </summary>
+    Public ReadOnly Property dayHms As String
+        Get
+            Return get_dayHms()
+        End Get
+    End Property
 
     ''' <summary>
     ''' Now as fixed-width digits, so text order is entry order.

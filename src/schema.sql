@@ -231,3 +231,46 @@ create table TBA104 (
     C03 numeric(12,2),
     C06 varchar(1)
 );
+create table TBB012 (
+    A01 varchar(20),
+    A02 varchar(50),
+    C01 varchar(10),
+    C02 varchar(10),
+    C03 numeric(12,2),
+    C04 numeric(12,2),
+    C05 varchar(1),
+    C06 varchar(50),
+    C07 varchar(7),
+    C08 varchar(200),
+    C09 varchar(50),
+    C10 varchar(50),
+    C11 varchar(50),
+    C12 varchar(8),
+    C13 varchar(50),
+    C14 varchar(50),
+    C15 varchar(50),
+    C16 varchar(50),
+    C17 numeric(12,2),
+    C18 numeric(12,2),
+    C19 varchar(50),
+    C20 varchar(19),
+    C21 varchar(19),
+    C22 varchar(50),
+    C23 varchar(50),
+    primary key (A01, A02)
+);
+create table TBB013 (
+    A01 varchar(20),
+    A02 varchar(50),
+    A03 int,
+    C01 varchar(50),
+    C02 varchar(200),
+    C03 numeric(12,2),
+    C04 varchar(50),
+    C05 varchar(1),
+    C06 varchar(50),
+    C07 varchar(50),
+    C08 varchar(10),
+    C09 varchar(50),
+    primary key (A01, A02, A03)
+);
