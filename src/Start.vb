@@ -18,6 +18,8 @@ Module Start
         Select Case If(args.Length > 0, args(0), "frmInvoce")
             Case "afrmTest"
                 Call New afrmTest().gHelp(DB, msg)
+            Case "frmInvoceC"
+                Call New frmInvoceC().gHelp(DB, DBType, msg, CompUser, If(args.Length > 1, args(1), "1"))
         End Select
     End Sub
 End Module

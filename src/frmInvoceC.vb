@@ -297,7 +297,7 @@ Public Class frmInvoceC
             btnC1.Enabled = True
             cmdGetNumeric.Enabled = True
             cmdGetNumeric.Text = "確認"
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(X1)
+            If System.Runtime.InteropServices.Marshal.IsComObject(X1) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(X1)
             GC.Collect()
         End Try
     End Sub
