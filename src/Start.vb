@@ -18,6 +18,16 @@ Module Start
         Select Case If(args.Length > 0, args(0), "frmInvoce")
             Case "afrmTest"
                 Call New afrmTest().gHelp(DB, msg)
+            Case "GetHelp"
+                AdoConn1 = DB
+                MsgBox(ShowHelp.GetHelp(args(1), args(2), If(args.Length > 3, args(3), "")))
+            Case "sHelpSEL"
+                AdoConn1 = DB
+                Dim aRet() As String = Nothing
+                Dim picked As Boolean = New sHelpSEL().gHelp(args(1), "Start", aRet)
+                MsgBox(picked & " " & String.Join("|_|", If(aRet, New String() {})))
+            Case "SelectDate"
+                MsgBox(ShowHelp.SelectDate(If(args.Length > 1, args(1), "")))
         End Select
     End Sub
 End Module

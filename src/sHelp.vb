@@ -4,12 +4,20 @@ Public Class sHelp
     Dim aReturn() As String
     Dim mydt As New DataTable
 
+    Public Sub New()
+        InitializeComponent()
+        ' Mono rebinds a grid when its window is made and rebuilds the generated columns, which would
+        ' drop the captions, formats and hidden columns gHelp sets before ShowDialog; so it is made here.
+        Dim hWnd As IntPtr = DataGridView1.Handle
+    End Sub
+
     ''' <summary>
     ''' cFname and rColLen are 1-based: element i+1 sets up grid column i, and element 0 is ignored.
     ''' Returns True only after a row is double-clicked.
     ''' </summary>
     Function gHelp(ByVal cHname As String, ByVal rStr As String, ByVal cFname() As String, ByVal rColLen() As String, ByRef aRet() As String) As Boolean
         lReturn = False
+        Me.Text = cHname
         Try
             mydt.Clear()
             AdoConn1.objCmd.CommandText = rStr

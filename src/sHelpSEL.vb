@@ -8,6 +8,14 @@ Public Class sHelpSEL
     Dim myInFromName As String
     Dim mycData1 As String, mycData2 As String
     Dim mycData3 As String, mycData4 As String
+
+    Public Sub New()
+        InitializeComponent()
+        ' Mono rebinds a grid when its window is made and rebuilds the generated columns, which would
+        ' drop the captions, formats and hidden columns gHelp sets before ShowDialog; so it is made here.
+        Dim hWnd As IntPtr = DataGridView1.Handle
+    End Sub
+
     '要帶出，又不要顯示的欄位.
     Private Sub sHelp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Icon = AppFromIcon() '重設 Icon

@@ -33,6 +33,8 @@ Public Class UiDriver
     Private Sub Watch()
         While running
             Thread.Sleep(100)
+            ' A driver disposed during the sleep must leave the next test's forms alone.
+            If Not running Then Exit While
             Dim top As Form = Nothing
             Try
                 For Each f As Form In Application.OpenForms
