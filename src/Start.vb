@@ -20,6 +20,16 @@ Module Start
                 Call New afrmTest().gHelp(DB, msg)
             Case "frmInvoceC"
                 Call New frmInvoceC().gHelp(DB, DBType, msg, CompUser, If(args.Length > 1, args(1), "1"))
+            Case "GetHelp"
+                AdoConn1 = DB
+                MsgBox(ShowHelp.GetHelp(args(1), args(2), If(args.Length > 3, args(3), "")))
+            Case "sHelpSEL"
+                AdoConn1 = DB
+                Dim aRet() As String = Nothing
+                Dim picked As Boolean = New sHelpSEL().gHelp(args(1), "Start", aRet)
+                MsgBox(picked & " " & String.Join("|_|", If(aRet, New String() {})))
+            Case "SelectDate"
+                MsgBox(ShowHelp.SelectDate(If(args.Length > 1, args(1), "")))
         End Select
     End Sub
 End Module
