@@ -5,6 +5,7 @@ root=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)
 export STUB_DATA=${STUB_DATA:-/tmp/brasanor/stubdata}
 stub_proxy=http://127.0.0.1:18080   # http_proxy for the program only: dotnet restore must not use it
 export MONO_IOMAP=all
+export FONTCONFIG_FILE="$root/stubs/fonts.conf"
 export PATH="$root/stubs/programs:$PATH"
 mkdir -p "$STUB_DATA/files" /tmp/brasanor/E-INVOICE
 
