@@ -16,6 +16,8 @@ Module Start
         PubLoginID = My.Settings.LoginID
         EINV_PATH = My.Settings.EINV_PATH
         Select Case If(args.Length > 0, args(0), "frmInvoce")
+            Case "frmInvoce"
+                Call New frmInvoce().gHelp(DB, DBType, msg, CompUser)
             Case "afrmTest"
                 Call New afrmTest().gHelp(DB, msg)
         End Select
