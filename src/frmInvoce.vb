@@ -40,7 +40,7 @@ Public Class frmInvoce
             DA1.Dispose()
         End Try
 
-        ToolTip2.SetToolTip(ButtonINV2, "所有商品庫存、成本資訊一覽")
+        ToolTip2.SetToolTip(ButtonINV2, "查詢貴公司是否已有工商憑證")
         ms_ttf(Me, "微軟正黑體")
     End Sub
     Private Sub ButtonClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClose.Click
