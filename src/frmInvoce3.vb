@@ -3,6 +3,10 @@
 ''' e-invoice application form (stage 4).
 ''' </summary>
 Public Class frmInvoce3
+    ' The stage and summary 確認 records; frmInvoce9 sets its own.
+    Protected Stage As String = "4"
+    Protected Summary As String = "電子發票使用申請表送件"
+
     Private Sub frmCardMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         Dispose()
     End Sub
@@ -79,8 +83,10 @@ Public Class frmInvoce3
         If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim key As String = DataGridView1.CurrentRow.Cells(0).Value.ToString()
         Try
-            AdoConn1.objCmd.CommandText = " update cardhome.dbo.EZ電子發票 set 目前步驟='4',摘要='電子發票使用申請表送件' where 申裝編號=?"
+            AdoConn1.objCmd.CommandText = " update cardhome.dbo.EZ電子發票 set 目前步驟=?,摘要=? where 申裝編號=?"
             AdoConn1.objCmd.Parameters.Clear()
+            AdoConn1.objCmd.Parameters.AddWithValue("@stage", Stage)
+            AdoConn1.objCmd.Parameters.AddWithValue("@summary", Summary)
             AdoConn1.objCmd.Parameters.AddWithValue("@id", key)
             AdoConn1.objCmd.ExecuteNonQuery()
             AdoConn1.objCmd.Parameters.Clear()
