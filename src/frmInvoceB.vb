@@ -105,9 +105,9 @@ Public Class frmInvoceB
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         Dim sql1 As String
-        ' The step is stored as the text '15', and the row is picked by the 申裝編號 in column 0 of
+        ' The step is stored as the text '7', and the row is picked by the 申裝編號 in column 0 of
         ' the current row.
-        sql1 = " update cardhome.dbo.EZ電子發票 set 目前步驟='15',摘要='登錄正式大平台'" & _
+        sql1 = " update cardhome.dbo.EZ電子發票 set 目前步驟='7',摘要='登錄正式大平台'" & _
         " where 申裝編號 ='" & Replace(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString, "'", "''") & "'"
         Try
             AdoConn1.objCmd.CommandText = sql1
