@@ -18,6 +18,8 @@ Module Start
         Select Case If(args.Length > 0, args(0), "frmInvoce")
             Case "afrmTest"
                 Call New afrmTest().gHelp(DB, msg)
+            Case "frmInvoce00"
+                Call New frmInvoce00().gHelp(DB, DBType, msg, CompUser)
         End Select
     End Sub
 End Module

@@ -264,7 +264,7 @@ loads:
     End Sub
 
     Private Sub ButtonINV7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonINV7.Click
-        Dim A As New BRASANOR.frmInvoceA
+        Dim A As New BRASANOR.frmInvoceB
         A.Owner = Me
         A.ShowDialog()
 
