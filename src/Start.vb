@@ -32,6 +32,8 @@ Module Start
                 MsgBox(picked & " " & String.Join("|_|", If(aRet, New String() {})))
             Case "SelectDate"
                 MsgBox(ShowHelp.SelectDate(If(args.Length > 1, args(1), "")))
+            Case "frmInvoce00"
+                Call New frmInvoce00().gHelp(DB, DBType, msg, CompUser)
         End Select
     End Sub
 End Module
