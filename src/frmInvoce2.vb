@@ -12,7 +12,7 @@ Public Class frmInvoce2
         Try
             If PubLoginID.Trim() <> "" Then
             End If
-            ShowGrid(0)
+            ShowGrid(-1)
             ms_ttf(Me, "微軟正黑體")
         Catch ex As Exception
 
@@ -28,9 +28,9 @@ Public Class frmInvoce2
     End Sub
     ''' <summary>
     ''' Fills the grid with the applications of the logged-in company account and highlights one
-    ''' row; an index1 of 0 picks the last row instead of the first.
+    ''' row; an index1 of -1 picks the last row.
     ''' </summary>
-    Private Sub ShowGrid(Optional ByVal index1 As Integer = 0)
+    Private Sub ShowGrid(Optional ByVal index1 As Integer = -1)
         Dim dt As New DataTable()
         Dim s1 As String = ""
 
@@ -79,7 +79,7 @@ Public Class frmInvoce2
             Next
 
         End With
-        If index1 = 0 Then
+        If index1 = -1 Then
             index1 = DataGridView1.RowCount - 1
         End If
         dt.Dispose()

@@ -18,7 +18,7 @@ Public Class frmInvoce32
 
             End If
             set_invoice_com(Me.ComboINV)
-            ShowGrid(0)
+            ShowGrid(-1)
             ms_ttf(Me, "微軟正黑體")
 
         Catch ex As Exception
@@ -32,7 +32,7 @@ Public Class frmInvoce32
         Me.Close()
     End Sub
 
-    Private Sub ShowGrid(Optional ByVal index1 As Integer = 0)
+    Private Sub ShowGrid(Optional ByVal index1 As Integer = -1)
         Dim DT As New DataTable
         Dim SQLselect As String = ""
         Dim strsql1 As String
@@ -89,10 +89,8 @@ Public Class frmInvoce32
         End With
         DT.Dispose()
         If DataGridView1.Rows.Count > 0 Then
-            If index1 = 0 Then
-                ' An index of 0 means "no row chosen" and selects the last row instead, so the
-                ' first row can never be asked for by number. After saving row 0, the refresh
-                ' lands on the last row.
+            If index1 = -1 Then
+                ' An index of -1 means "no row chosen" and selects the last row.
                 index1 = DataGridView1.RowCount - 1
 
             End If
@@ -218,7 +216,7 @@ Public Class frmInvoce32
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ShowGrid(0)
+        ShowGrid(-1)
     End Sub
 
     Private Sub TextBoxKEY_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxKEY.KeyPress

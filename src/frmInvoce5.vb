@@ -31,7 +31,7 @@ Public Class frmInvoce5
         Me.Close()
     End Sub
 
-    Private Sub ShowGrid(Optional ByVal index1 As Integer = 0)
+    Private Sub ShowGrid(Optional ByVal index1 As Integer = -1)
         Dim sqlstr As String = ""
         Dim sqlCheck As String = ""
         Using dt1 As New DataTable
@@ -80,9 +80,8 @@ Public Class frmInvoce5
                 Next
             End With
             dt1.Dispose()
-            ' Zero means "no row given", so the last row is selected. A caller cannot pick the
-            ' first row by passing 0.
-            If index1 = 0 Then
+            ' -1 means "no row given", so the last row is selected.
+            If index1 = -1 Then
                 index1 = DataGridView1.RowCount - 1
             End If
 
@@ -142,8 +141,7 @@ Public Class frmInvoce5
                 AdoConn1.objCmd.CommandText = sqlstr
                 AdoConn1.objCmd.ExecuteNonQuery()
                 MsgBox_fw("更新成功。", MsgBoxStyle.OkOnly, "")
-                ' The grid is reloaded and the same row index is selected again. An index of 0 is
-                ' treated by ShowGrid as "last row".
+                ' The grid is reloaded and the same row index is selected again.
                 Call ShowGrid(DataGridView1.CurrentRow.Index)
             Catch ex As Exception
 

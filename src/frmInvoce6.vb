@@ -29,7 +29,7 @@ Public Class frmInvoce6
             If PubLoginID.Trim <> "" Then
             End If
             set_invoice_com(ComboINV)
-            ShowGrid(0)
+            ShowGrid(-1)
             ms_ttf(Me, "微軟正黑體")
         Catch ex As Exception
         Finally
@@ -44,7 +44,7 @@ Public Class frmInvoce6
         Return If(value, "").Replace("'", "''")
     End Function
 
-    Private Sub ShowGrid(Optional ByVal index1 As Integer = 0)
+    Private Sub ShowGrid(Optional ByVal index1 As Integer = -1)
         Dim dt1 As New DataTable
         Dim str1 As String = ""
         Dim str2 As String = ""
@@ -90,7 +90,7 @@ Public Class frmInvoce6
         End With
         dt1.Dispose()
         If DataGridView1.Rows.Count > 0 Then
-            If index1 = 0 Then index1 = DataGridView1.RowCount - 1
+            If index1 = -1 Then index1 = DataGridView1.RowCount - 1
             ShowData(DataGridView1.Rows(index1).Cells(2).Value.ToString)
             DataGridView1.Rows(index1).DefaultCellStyle.BackColor = Fun_Days.LockColor
             DataGridView1.Rows(index1).DefaultCellStyle.SelectionBackColor = Fun_Days.LockColor
@@ -276,7 +276,7 @@ Public Class frmInvoce6
     End Sub
 
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
-        ShowGrid(0)
+        ShowGrid(-1)
     End Sub
 
     Private Sub LinkLabel1_LinkClicked_1(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked

@@ -34,7 +34,7 @@ Public Class frmInvoce7
     Private Sub ButtonClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClose.Click
         Me.Close()
     End Sub
-    Private Sub ShowGrid(Optional ByVal index1 As Integer = 0)
+    Private Sub ShowGrid(Optional ByVal index1 As Integer = -1)
         Dim tbl As New DataTable
         Dim Str As String = ""
         Dim Whstr As String = ""
@@ -88,9 +88,9 @@ Public Class frmInvoce7
         End With
         tbl.Dispose()
         If DataGridView1.Rows.Count > 0 Then
-            ' An index of 0 means "none given", so the last row is picked; a caller passing row 0
-            ' lands on the last row. Any other index must still exist after the refresh.
-            If index1 = 0 Then
+            ' An index of -1 means "none given", so the last row is picked. Any other index must
+            ' still exist after the refresh.
+            If index1 = -1 Then
                 index1 = DataGridView1.RowCount - 1
             End If
             Call ShowData(DataGridView1.Rows(index1).Cells(2).Value.ToString)

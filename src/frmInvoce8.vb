@@ -36,7 +36,7 @@ Public Class frmInvoce8
         Me.Close()
     End Sub
 
-    Private Sub ShowGrid(Optional ByVal index1 As Integer = 0)
+    Private Sub ShowGrid(Optional ByVal index1 As Integer = -1)
         Dim dt2 As New DataTable
         Dim strCmd As String = ""
         Dim strCmd1 As String = ""
@@ -96,9 +96,8 @@ Public Class frmInvoce8
         End With
         dt2.Dispose()
         If DataGridView1.Rows.Count > 0 Then
-            ' An index of 0 means "no choice" and selects the last row. A refresh after acting on
-            ' the first row therefore lands on the last row.
-            If index1 = 0 Then
+            ' An index of -1 means "no choice" and selects the last row.
+            If index1 = -1 Then
                 index1 = DataGridView1.RowCount - 1
             End If
             ' ShowData reads Rows(0) of its result, so a tax ID with no matching record throws

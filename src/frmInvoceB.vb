@@ -15,7 +15,7 @@ Public Class frmInvoceB
             With Me
                 If PubLoginID.Trim <> "" Then
                 End If
-                Call Me.ShowGrid(0)
+                Call Me.ShowGrid(-1)
                 Call ms_ttf(Me, "微軟正黑體") '最後換,不能中斷
             End With
         Catch ex As Exception
@@ -27,7 +27,7 @@ Public Class frmInvoceB
         Me.Close()
     End Sub
 
-    Private Sub ShowGrid(Optional index1 As Integer = 0)
+    Private Sub ShowGrid(Optional index1 As Integer = -1)
         Dim i As Integer
         Dim myString As String
         Dim myDT As DataTable = New DataTable
@@ -69,9 +69,9 @@ Public Class frmInvoceB
                 End Select
             Next
         End With
-        ' An index of 0 means "use the last row", so row 0 can never be chosen explicitly. With no
-        ' rows the index becomes -1 and Rows(-1) throws.
-        If index1 = 0 Then index1 = DataGridView1.RowCount - 1
+        ' An index of -1 means "use the last row". With no rows the index stays -1 and Rows(-1)
+        ' throws.
+        If index1 = -1 Then index1 = DataGridView1.RowCount - 1
         myDT.Dispose()
         Call ShowData(DataGridView1.Rows(index1).Cells(2).Value.ToString)
         DataGridView1.Rows(index1).DefaultCellStyle.BackColor = LockColor
@@ -114,8 +114,6 @@ Public Class frmInvoceB
             AdoConn1.objCmd.ExecuteNonQuery()
 
             Fun_Days.MsgBox_fw("更新成功。", MsgBoxStyle.OkOnly, "")
-            ' A current row of 0 is read as "last row" by ShowGrid, so after updating the first
-            ' row the last row is highlighted.
             Call ShowGrid(DataGridView1.CurrentRow.Index)
         Catch ex As Exception
 

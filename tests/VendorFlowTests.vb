@@ -263,6 +263,25 @@ Public Class VendorFlowTests
     End Sub
 
     <Fact>
+    Public Sub AfterASaveTheStepStaysOnTheSavedApplication()
+        NewApplication("6") : NewApplication("6") : NewApplication("6")
+        Dim saved As New List(Of String), shown As New List(Of String)
+        Using drv As New UiDriver
+            InStep(Of frmInvoceB)(drv, Function(f) f.ButtonINV7,
+                                  Sub(s)
+                                      For Each i In {0, 1}
+                                          s.DataGridView1.CurrentCell = s.DataGridView1.Rows(i).Cells(0)
+                                          saved.Add(s.DataGridView1.Rows(i).Cells(2).Value.ToString)
+                                          s.Button1.PerformClick()
+                                          shown.Add(s.DataGridView1.CurrentRow.Cells(2).Value.ToString & " " & s.Button1.Text)
+                                      Next
+                                  End Sub)
+            Launch(drv)
+        End Using
+        Assert.Equal(saved.Select(Function(sn) sn & " 五號測試" & sn & " 登錄完成"), shown)
+    End Sub
+
+    <Fact>
     Public Sub EmptyTurnkeyFieldIsRefused()
         Dim sn As String = NewApplication("4")
         Using drv As New UiDriver

@@ -1,4 +1,6 @@
 ' Stand-in for OLE DB over PostgreSQL: OleDbCommand, its positional parameters and OleDbException, over Npgsql.
+' After an UPDATE or INSERT the table is put back in its primary key's order, as SQL Server keeps a table in
+' its clustered key's order, so a query without ORDER BY finds an updated row at the same place.
 Imports System.Collections.ObjectModel
 Imports System.Data
 Imports System.Data.Common
@@ -25,7 +27,16 @@ Namespace BRASANOR
         End Sub
 
         Public Function ExecuteNonQuery() As Integer
-            Return Run("ExecuteNonQuery", Function(c) c.ExecuteNonQuery())
+            Return Run("ExecuteNonQuery", Function(c)
+                                              Dim n = c.ExecuteNonQuery()
+                                              For Each t In SqlDialect.WrittenTables(c.CommandText)
+                                                  Using k As New NpgsqlCommand("select public.keep_key_order(to_regclass(@t))", c.Connection, c.Transaction)
+                                                      k.Parameters.AddWithValue("t", t)
+                                                      k.ExecuteNonQuery()
+                                                  End Using
+                                              Next
+                                              Return n
+                                          End Function)
         End Function
 
         ' Nothing when there is no row, DBNull.Value when the first column is NULL.

@@ -14,6 +14,7 @@ Namespace BRASANOR
         Private ReadOnly Mark As New Regex("\?")
         Private ReadOnly SelectTop As New Regex("\bselect(\s+distinct)?\s+top\s*\(?\s*(\d+)\s*\)?\s*", RegexOptions.IgnoreCase)
         Private ReadOnly SetOperatorBefore As New Regex("\b(union(\s+all)?|except|intersect)\s*$", RegexOptions.IgnoreCase)
+        Private ReadOnly Written As New Regex("\b(?:update|insert(?:\s+into)?)\s+([^\s(;]+)", RegexOptions.IgnoreCase)
         Private ReadOnly ClauseAt As New Regex("\G\b(union|except|intersect|order\s+by)\b", RegexOptions.IgnoreCase)
 
         ' Outside string literals and -- comments: #name -> pg_temp.name (a session temp table, as on SQL Server),
@@ -28,6 +29,11 @@ Namespace BRASANOR
                                            End Function)
             marks = n
             Return sql
+        End Function
+
+        ' The names of the tables that the UPDATE and INSERT statements of sql write to.
+        Friend Function WrittenTables(sql As String) As IEnumerable(Of String)
+            Return From m In Written.Matches(Masked(sql)).Cast(Of Match)() Select sql.Substring(m.Groups(1).Index, m.Groups(1).Length)
         End Function
 
         ' The text with the inside of '...', "..." and -- comments blanked out, so patterns see only SQL;
