@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Does the host ERP's part: reads the settings, opens the database and calls the entry named by
-''' the first argument through its own gHelp.
+''' the first argument through its own gHelp, showing its message when it returns False.
 ''' </summary>
 Module Start
     Sub Main(ByVal args() As String)
@@ -17,11 +17,11 @@ Module Start
         EINV_PATH = My.Settings.EINV_PATH
         Select Case If(args.Length > 0, args(0), "frmInvoce")
             Case "frmInvoce"
-                Call New frmInvoce().gHelp(DB, DBType, msg, CompUser)
+                If Not New frmInvoce().gHelp(DB, DBType, msg, CompUser) Then MsgBox(msg)
             Case "afrmTest"
-                Call New afrmTest().gHelp(DB, msg)
+                If Not New afrmTest().gHelp(DB, msg) Then MsgBox(msg)
             Case "frmInvoceC"
-                Call New frmInvoceC().gHelp(DB, DBType, msg, CompUser, If(args.Length > 1, args(1), "1"))
+                If Not New frmInvoceC().gHelp(DB, DBType, msg, CompUser, If(args.Length > 1, args(1), "1")) Then MsgBox(msg)
             Case "GetHelp"
                 AdoConn1 = DB
                 MsgBox(ShowHelp.GetHelp(args(1), args(2), If(args.Length > 3, args(3), "")))
@@ -33,7 +33,7 @@ Module Start
             Case "SelectDate"
                 MsgBox(ShowHelp.SelectDate(If(args.Length > 1, args(1), "")))
             Case "frmInvoce00"
-                Call New frmInvoce00().gHelp(DB, DBType, msg, CompUser)
+                If Not New frmInvoce00().gHelp(DB, DBType, msg, CompUser) Then MsgBox(msg)
         End Select
     End Sub
 End Module

@@ -19,30 +19,36 @@ Public Class FoundationTests
         Assert.Equal("", msg)
     End Sub
 
-    <Fact>
-    Public Sub AfrmTestWithFailingQueryReturnsFalseUnopened()
-        Dim msg As String = ""
-        Using drv As New UiDriver(5)
-            ' A ClassDB never opened has no connection, so its query fails.
-            Assert.False(New afrmTest().gHelp(New ClassDB(BRASANOR.My.MySettings.Default.ConnectionString), msg))
-        End Using
-        Assert.NotEqual("", msg)
-        Assert.Equal(0, Application.OpenForms.Count)
-    End Sub
-
-    <Fact>
-    Public Sub StartShowsOpensMessageWhenTheDatabaseRefuses()
+    ''' <summary>
+    ''' Starts the afrmTest entry on the connection string that change makes; returns what its message boxes said.
+    ''' </summary>
+    Private Shared Function StartAfrmTest(ByVal change As Func(Of String, String)) As String
         Dim settings = BRASANOR.My.MySettings.Default
         Dim good As String = settings.ConnectionString
-        settings("ConnectionString") = good.Replace("Password=", "Password=wrong")
+        settings("ConnectionString") = change(good)
         Try
             Using drv As New UiDriver(20)
+                drv.Run(Of afrmTest)(Sub(f)
+                                         drv.Messages.Add("afrmTest opened")
+                                         f.Close()
+                                     End Sub)
                 Start.Main({"afrmTest"})
-                Assert.Contains("password", drv.Said, StringComparison.OrdinalIgnoreCase)
+                Return drv.Said
             End Using
         Finally
             settings("ConnectionString") = good
         End Try
+    End Function
+
+    <Fact>
+    Public Sub StartShowsOpensMessageWhenTheDatabaseRefuses()
+        Assert.Contains("password", StartAfrmTest(Function(s) s.Replace("Password=", "Password=wrong")), StringComparison.OrdinalIgnoreCase)
+    End Sub
+
+    <Fact>
+    Public Sub StartShowsTheMessageOfAnEntryWhoseTableCannotBeRead()
+        ' With only dbo searched, TBA021 is not found: afrmTest never opens and returns the error.
+        Assert.Equal("relation ""tba021"" does not exist", StartAfrmTest(Function(s) s & ";Search Path=dbo"))
     End Sub
 
     <Fact>
