@@ -18,14 +18,6 @@ Namespace BRASANOR
         Public Property CommandTimeout As Integer = 30
         Public ReadOnly Property Parameters As New OleDbParameterCollection()
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(cmdText As String, Optional connection As OleDbConnection = Nothing)
-            CommandText = cmdText
-            Me.Connection = connection
-        End Sub
-
         Public Function ExecuteNonQuery() As Integer
             Return Run("ExecuteNonQuery", Function(c)
                                               Dim n = c.ExecuteNonQuery()
@@ -44,24 +36,19 @@ Namespace BRASANOR
             Return Run("ExecuteScalar", Function(c) c.ExecuteScalar())
         End Function
 
-        ' The Npgsql reader itself. Like OLE DB without MARS, nothing else runs on the connection until it is closed.
-        Public Function ExecuteReader(Optional behavior As CommandBehavior = CommandBehavior.Default) As DbDataReader
-            Return Run("ExecuteReader", Function(c) c.ExecuteReader(behavior), keepCommand:=True)
-        End Function
-
         Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
 
         ' Runs f on an Npgsql command made from this one; a PostgreSQL error comes out as an OleDbException
         ' whose Message is PostgreSQL's message text.
-        Friend Function Run(Of T)(method As String, f As Func(Of NpgsqlCommand, T), Optional keepCommand As Boolean = False) As T
+        Friend Function Run(Of T)(method As String, f As Func(Of NpgsqlCommand, T)) As T
             Dim c = ToNpgsql(method)
             Try
                 Return f(c)
             Catch ex As PostgresException
                 Throw New OleDbException(ex.MessageText, ex)
             Finally
-                If Not keepCommand Then c.Dispose()
+                c.Dispose()
             End Try
         End Function
 

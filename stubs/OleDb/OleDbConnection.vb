@@ -93,7 +93,6 @@ Namespace BRASANOR
     End Class
 
     Public Class OleDbTransaction
-        Implements IDisposable
 
         Friend ReadOnly Npg As NpgsqlTransaction
         Private _connection As OleDbConnection ' Nothing once committed or rolled back
@@ -109,10 +108,6 @@ Namespace BRASANOR
 
         Public Sub Rollback()
             Finish(AddressOf Npg.Rollback)
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            If _connection IsNot Nothing Then Rollback()
         End Sub
 
         Private Sub Finish(commitOrRollback As Action)
