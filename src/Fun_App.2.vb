@@ -255,7 +255,7 @@ chkok1:
                     Else
                         msgxx2 = ""
                         If tbd.Rows(P異動INDEX)("C07").ToString.Trim = "100" Then
-                            msgxx2 = fw(" 優惠價: ") + FormatRound(tbd.Rows(P異動INDEX)("C03").ToString, False)
+                            msgxx2 = fw(" 優惠價: ") + FormatRound(tbd.Rows(P異動INDEX)("C02").ToString, False)
                         Else
                             msgxx2 = fw(" 折扣: ") + FormatRound(tbd.Rows(P異動INDEX)("C07").ToString, False) + "%"
 

@@ -24,9 +24,10 @@ Partial Module Fun_App
         Try
             '..................................................
             '先準備將TotalQy>1單筆要乘以數量整理成複雜
-            mydt2.DefaultView.RowFilter = "C22 > 1 and (C02 * C22)  =C03 and C07=100 and C18='' and C15 =''"
+            mydt2.DefaultView.RowFilter = "C22 > 1 and C22 = Convert(C22, 'System.Int32') and (C02 * C22)  =C03 and C07=100 and Trim(IsNull(C18,''))='' and Trim(IsNull(C15,''))=''"
             ' This snapshot is taken before removal because the copies are built from it.
-            ' Lines with a rate other than 100, or with C18 or C15 set, keep their quantity.
+            ' Lines with a fractional quantity, a rate other than 100, or with C18 or C15 set keep
+            ' their quantity; an empty or null note counts as not set.
             dt18 = mydt2.DefaultView.ToTable
             mydt2.DefaultView.RowFilter = ""
             If dt18.Rows.Count = 0 Then
@@ -36,9 +37,9 @@ Partial Module Fun_App
                 While i2 >= 0
                     ' This test must match the RowFilter above. A row that is removed but
                     ' missing from the snapshot is lost, and one in the snapshot but not
-                    ' removed ends up duplicated. And does not short-circuit, so a null in any
-                    ' of these columns throws.
-                    If Convert.ToDouble(mydt2.Rows(i2)("C22")) > 1 And CDbl(mydt2.Rows(i2)("C02")) * CDbl(mydt2.Rows(i2)("C22")) = CDbl(mydt2.Rows(i2)("C03")) And mydt2.Rows(i2)("C07") = 100 And mydt2.Rows(i2)("C18").ToString.Trim = "" And mydt2.Rows(i2)("C15").ToString.Trim = "" Then
+                    ' removed ends up duplicated. And does not short-circuit, so a null quantity,
+                    ' price, amount or rate throws.
+                    If Convert.ToDouble(mydt2.Rows(i2)("C22")) > 1 And CDbl(mydt2.Rows(i2)("C22")) = Int(CDbl(mydt2.Rows(i2)("C22"))) And CDbl(mydt2.Rows(i2)("C02")) * CDbl(mydt2.Rows(i2)("C22")) = CDbl(mydt2.Rows(i2)("C03")) And mydt2.Rows(i2)("C07") = 100 And mydt2.Rows(i2)("C18").ToString.Trim = "" And mydt2.Rows(i2)("C15").ToString.Trim = "" Then
                         mydt2.Rows.RemoveAt(i2)
                     End If
                     i2 -= 1
@@ -79,8 +80,9 @@ Partial Module Fun_App
             End If
 
             ' This is the same split for mydt3, where C02 is the quantity, C03 the unit price
-            ' and C04 the amount. Rows with C11, C10 or C17 set keep their quantity.
-            mydt3.DefaultView.RowFilter = "C02 > 1 and (C03 * C02 )=C04 and C06=100 and C11='' and C10='' and C17=''"
+            ' and C04 the amount. Rows with a fractional quantity, or with C11, C10 or C17 set, keep
+            ' their quantity.
+            mydt3.DefaultView.RowFilter = "C02 > 1 and C02 = Convert(C02, 'System.Int32') and (C03 * C02 )=C04 and C06=100 and Trim(IsNull(C11,''))='' and Trim(IsNull(C10,''))='' and Trim(IsNull(C17,''))=''"
             dt19 = mydt3.DefaultView.ToTable
             mydt3.DefaultView.RowFilter = ""
             If dt19.Rows.Count = 0 Then
@@ -88,7 +90,7 @@ Partial Module Fun_App
                 i2 = mydt3.Rows.Count - 1
                 While i2 >= 0
                     ' This must match the filter above, for the same reason as in mydt2.
-                    If Convert.ToDouble(mydt3.Rows(i2)("C02")) > 1 And CDbl(mydt3.Rows(i2)("C03")) * CDbl(mydt3.Rows(i2)("C02")) = CDbl(mydt3.Rows(i2)("C04")) And mydt3.Rows(i2)("C06") = 100 And mydt3.Rows(i2)("C11").ToString.Trim = "" And mydt3.Rows(i2)("C10").ToString.Trim = "" And mydt3.Rows(i2)("C17").ToString.Trim = "" Then
+                    If Convert.ToDouble(mydt3.Rows(i2)("C02")) > 1 And CDbl(mydt3.Rows(i2)("C02")) = Int(CDbl(mydt3.Rows(i2)("C02"))) And CDbl(mydt3.Rows(i2)("C03")) * CDbl(mydt3.Rows(i2)("C02")) = CDbl(mydt3.Rows(i2)("C04")) And mydt3.Rows(i2)("C06") = 100 And mydt3.Rows(i2)("C11").ToString.Trim = "" And mydt3.Rows(i2)("C10").ToString.Trim = "" And mydt3.Rows(i2)("C17").ToString.Trim = "" Then
                         mydt3.Rows.RemoveAt(i2)
                     End If
                     i2 -= 1
@@ -154,7 +156,7 @@ Partial Module Fun_App
 
     ''' <summary>
     ''' Runs bundle matching on both tables until neither finds anything, then merges gift
-    ''' entries and adds them. It returns True even when comp_add_set returns False.
+    ''' entries and adds them. It returns False, with comp_add_set's message, when adding them fails.
     ''' </summary>
     Private Function comp_set3(ByRef mydt2 As DataTable, ByRef mydt3 As DataTable, ByRef comptb As DataTable, ByRef tbadd As DataTable, ByRef msgx As String, ByRef ComboC05 As ComboBox, ByRef DataGridView1 As DataGridView, ByRef DataGridView2 As DataGridView, ByRef ItemColImage As Integer, ByVal by倉庫代號 As String, Optional ByVal bydec匯率 As Decimal = 1D) As Boolean
         Dim s As String = ""
@@ -197,6 +199,8 @@ Partial Module Fun_App
                 ' tbadd is ByRef, so the caller's table is replaced by the merged one.
                 tbadd = dt15.Copy
                 If comp_add_set(mydt2, mydt3, tbadd, ComboC05, DataGridView1, DataGridView2, ItemColImage, msgx, by倉庫代號, bydec匯率) Then
+                Else
+                    Return False
                 End If
             End If
             Return True

@@ -34,6 +34,8 @@ Partial Module Fun_App
                                     Return True
                                 End If
                             End If
+                            ' The line is counted: it counts toward no other requirement.
+                            Exit For
                         End If
                     End If
                 Next
@@ -67,6 +69,8 @@ Partial Module Fun_App
                                     Return True
                                 End If
                             End If
+                            ' The line is counted: it counts toward no other requirement.
+                            Exit For
                         End If
                     End If
                 Next
@@ -129,10 +133,10 @@ Partial Module Fun_App
             For n = 1 To CInt(CDbl(tbd.Rows(k)("bingo1")))
                 If tbd.Rows(k)("A03").ToString.Trim = "D" Then
                     p = find_row("A", mydt2, tbd.Rows(k)("A02").ToString.Trim)
-                    mydt2.Rows(p)("C19") = tbd.Rows(k)("A01").ToString.Trim
+                    If p >= 0 Then mydt2.Rows(p)("C19") = tbd.Rows(k)("A01").ToString.Trim
                 Else
                     p = find_row("B", mydt3, tbd.Rows(k)("A02").ToString.Trim)
-                    mydt3.Rows(p)("C12") = tbd.Rows(k)("A01").ToString.Trim
+                    If p >= 0 Then mydt3.Rows(p)("C12") = tbd.Rows(k)("A01").ToString.Trim
                 End If
             Next
         Next
@@ -143,12 +147,12 @@ Partial Module Fun_App
     End Sub
     ''' <summary>
     ''' Type "A" searches the mydt2 columns and any other type the mydt3 columns. Returns the first
-    ''' marked, unassigned line of the product; with no match it returns 0.
+    ''' marked, unassigned line of the product; with no match it returns -1.
     ''' </summary>
     Private Function find_row(ByVal type1 As String, ByRef tbd As DataTable, ByVal proid As String) As Integer
         Dim k, n As Integer
         k = 0
-        n = 0
+        n = -1
         If type1 = "A" Then
             For k = 0 To tbd.Rows.Count - 1
                 If tbd.Rows(k)("C01").ToString.Trim = proid And tbd.Rows(k)("C19").ToString.Trim = "" _

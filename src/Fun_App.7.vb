@@ -237,18 +237,17 @@ Partial Module Fun_App
     Sub Kill_process(ByVal process_id As String)
         Dim counter As Integer
         Dim myProcess() As Process
-        ' process_id is matched as a process name. An exception from Kill ends the loop, so any
-        ' remaining processes keep running.
+        ' process_id is matched as a process name. A process that has already exited or cannot be
+        ' killed is passed over, and the rest are still killed.
         If Process.GetProcessesByName(process_id).Length > 0 Then
             myProcess = Process.GetProcessesByName(process_id)
-            Try
-                For counter = 0 To myProcess.Length - 1
+            For counter = 0 To myProcess.Length - 1
+                Try
                     myProcess(counter).Kill()
-                Next
+                Catch ex As Exception
 
-            Catch ex As Exception
-
-            End Try
+                End Try
+            Next
 
         End If
         myProcess = Nothing

@@ -158,6 +158,7 @@ Partial Module Fun_App
             M_WebClient.Dispose()
             Return True
         Catch ex As Exception
+            M_WebClient.Dispose()
             Return False
         End Try
     End Function
@@ -445,7 +446,7 @@ Partial Module Fun_App
             End Select
         Next
         '以數字過濾資料
-        tb1.DefaultView.RowFilter = "num1 >= " & bt1 & " and num1 <=" & bt2
+        tb1.DefaultView.RowFilter = "num1 >= " & Str(CDbl(bt1)) & " and num1 <=" & Str(CDbl(bt2))
         tb1.DefaultView.Sort = "num1"
         tb1 = tb1.DefaultView.ToTable.Copy
         tb1.PrimaryKey = New DataColumn() {tb1.Columns("A01")}
@@ -481,7 +482,7 @@ Partial Module Fun_App
             End Select
         Next
         '以數字過濾資料
-        tb1.DefaultView.RowFilter = "num1 >= " & bt1 & " and num1 <=" & bt2
+        tb1.DefaultView.RowFilter = "num1 >= " & Str(CDbl(bt1)) & " and num1 <=" & Str(CDbl(bt2))
         tb1.DefaultView.Sort = "num1"
         tb1 = tb1.DefaultView.ToTable.Copy
     End Sub

@@ -112,7 +112,7 @@ Module Fun_App5
                         AdoConn1.objAdapt.Fill(DataSets2)
 
 
-                        If Not IsNumeric(DataSets2.Rows(0).Item("C09")) Then
+                        If DataSets2.Rows.Count = 0 OrElse Not IsNumeric(DataSets2.Rows(0).Item("C09")) Then
                             aryCode = "0"
                         Else
                             aryCode = DataSets2.Rows(0).Item("C09") '取商品組

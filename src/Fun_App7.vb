@@ -145,9 +145,11 @@ Module Fun_App7
             End If
             ' 開始寫入 費用 單頭檔
             Call sub_OtherMather(DB, strTBB012_A01, by費用日期, "0", "0", "0", strUserName, PuTBB012領料, by出庫單號, by倉庫代號)
+            by費用單號 = strTBB012_A01
 
         Catch ex As Exception
-            ' Validation raises land here too. Only False reaches the caller.
+            ' Validation raises land here too; the caller gets False and the reason in ErrMsg.
+            ErrMsg = Err.Description
             Return False
 
         End Try

@@ -143,12 +143,12 @@ Module Fun_Excel
         If nCnt > nLen Then Return dData
 
         Select Case UCase(cSeat)
-            Case "R" : dData = Right(Space(nLen) & dData, nLen)
-            Case "L" : dData = Left(dData & Space(nLen), nLen)
+            Case "R" : dData = Space(nLen - nCnt) & dData
+            Case "L" : dData = dData & Space(nLen - nCnt)
             Case Else
                 ' Any cSeat other than "R" or "L" centres the text. For nLen 10 and a width of 4,
                 ' nVer is 3, giving 3 spaces on each side.
-                nVer = (nLen - nCnt) / 2
+                nVer = (nLen - nCnt) \ 2
                 dData = Space(nVer + (nLen + nCnt) Mod 2) & dData & Space(nVer)
         End Select
         SetStr = dData

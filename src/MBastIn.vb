@@ -72,12 +72,13 @@ Module MBastIn
         Dim BufferSize As Integer = 65536  'Read in n bytes at a time
         Dim haveData As Boolean = True
         Dim buffer() As Byte
+        Dim stream As System.IO.FileStream = Nothing
         Try
             ' The file is read from byfilelistName.
             If Not My.Computer.FileSystem.FileExists(tfilelistCopyName) Then
                 Exit Sub
             End If
-            Dim stream As New System.IO.FileStream(tfilelistCopyName, System.IO.FileMode.Open)
+            stream = New System.IO.FileStream(tfilelistCopyName, System.IO.FileMode.Open)
 
             pubSql = " A01={0} and A02={1} "
             pubSql = String.Format(pubSql, SqlInsert(byType, False), SqlInsert(byfileName, False))
@@ -154,6 +155,8 @@ Module MBastIn
 
 
         Catch ex As Exception
+            ' The file is released before the error is raised again.
+            If stream IsNot Nothing Then stream.Close()
             Err.Description = Err.Description
             Err.Raise(1)
         End Try
@@ -170,6 +173,7 @@ Module MBastIn
         Dim SQLText As String
         Dim SQLUp As String
         Dim BufferSize As Integer = 131072 'Write n bytes at a time
+        Dim stream As System.IO.FileStream = Nothing
         Try
 
             Dim tFileCopy = Application.StartupPath & "\Image\" & Trim(byfileName) & "Down"
@@ -199,7 +203,7 @@ Module MBastIn
                 Dim currentLocation As Integer = 0
                 ' The download goes to the "Down" copy, and the real file is overwritten only
                 ' after every chunk has been written.
-                Dim stream As New System.IO.FileStream(tFileCopy, System.IO.FileMode.Create)
+                stream = New System.IO.FileStream(tFileCopy, System.IO.FileMode.Create)
 
 
                 Do While currentLocation < TotalBytes
@@ -229,6 +233,7 @@ Module MBastIn
             fun_fileDown = True
         Catch ex As Exception
             fun_fileDown = False
+            If stream IsNot Nothing Then stream.Close()
             Err.Description = Err.Description
             Err.Raise(1)
         End Try
@@ -251,16 +256,23 @@ Module MBastIn
                     My.Computer.FileSystem.CopyFile(byfineName, byfineNewName, True)
                 Else
                     Dim imageOrg As Image = New System.Drawing.Bitmap(byfineName)
+                    ' Each image that is replaced by a smaller one is disposed, the source file's
+                    ' bitmap first, so the file is not held open.
+                    Dim imageOld As Image
                     Dim percent As Double '顯示照片比率
                     ' The width is limited first and the height second, and both steps keep the
                     ' aspect ratio. 1000x1500 becomes 560x840, then 300x450.
                     If imageOrg.Width > 560 Then
                         percent = (560 / imageOrg.Width)
+                        imageOld = imageOrg
                         imageOrg = imageOrg.GetThumbnailImage(560, Convert.ToInt32(imageOrg.Height * percent), Nothing, Nothing)
+                        imageOld.Dispose()
                     End If
                     If imageOrg.Height > 450 Then
                         percent = (450 / imageOrg.Height)
+                        imageOld = imageOrg
                         imageOrg = imageOrg.GetThumbnailImage(Convert.ToInt32(imageOrg.Width * percent), 450, Nothing, Nothing)
+                        imageOld.Dispose()
                     End If
 
                     ' Index 1 is used as the JPEG encoder, so this depends on the order GDI+
@@ -284,6 +296,7 @@ Module MBastIn
                     ' Even after resizing at quality 70, a file larger than PubImageSize is still
                     ' rejected with error 1.
                     If PubImageSize < TBytes.Length Then
+                        imageOrg.Dispose()
                         Err.Description = "圖片壓縮後，圖片大小依然超過 100 KB，請縮小來源檔大小。"
                         Err.Raise(1)
                     End If

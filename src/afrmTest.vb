@@ -9,7 +9,7 @@ Public Class afrmTest
             sSql = " select * from TBA021 "
             Fun_Days.AdoConn1.GetDataTable(Fun_Days.AdoConn1, sSql, refmessage)
             ' A non-empty message means the load failed; raising here jumps to Catch, so the
-            ' dialog never opens and False is returned.
+            ' dialog never opens and False is returned with the message.
             If refmessage.Trim <> "" Then
                 Err.Description = refmessage
                 Err.Raise(1)
@@ -18,6 +18,7 @@ Public Class afrmTest
             Me.ShowDialog()
             Return True
         Catch ex As Exception
+            refmessage = Err.Description
             Return False
         End Try
     End Function

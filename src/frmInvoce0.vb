@@ -26,6 +26,7 @@ Public Class frmInvoce0
             ms_ttf(Me, "微軟正黑體")
 
         Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
         Finally
             TmpDT.Dispose()
         End Try
@@ -109,8 +110,8 @@ Public Class frmInvoce0
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
         AdoConn1.objAdapt.Fill(Tmpdt3)
 
-        ' Expects at least one row for this account. With none, Rows(0) throws, and the empty
-        ' Catch in Load also skips ShowGrid and the font setup.
+        ' Expects at least one row for this account. With none, Rows(0) throws, and Load shows the
+        ' error and skips ShowGrid and the font setup.
         txtSN.Text = Tmpdt3.Rows(0)("統一編號").ToString().Trim
         txtTit.Text = Tmpdt3.Rows(0)("發票抬頭").ToString().Trim
 
@@ -157,8 +158,7 @@ Public Class frmInvoce0
             ' the localized 初步審理中 text. The unused columns get empty strings.
             msgsql = " insert into cardhome.dbo.EZ電子發票 (申裝編號,企業帳號,收件人,聯絡電話,行動電話,email,發票抬頭,統一編號,郵遞區號,收件地址,收件人A,郵遞區號A,申裝時間,費用,目前步驟,摘要,備用1,備用2,非IC代碼,備用3,管區,管區分局,稅籍編號,使用者登入帳號,使用者登入密碼,傳送帳號,傳送密碼,傳送繞送代碼,AESKEY,發票樣章,測試帳號,測試密碼,收件地址A) values ('" & SqlStr(n_id) & "','" & SqlStr(Fun_Days.PubMSCompUser) & "','" & SqlStr(Me.txtMan.Text) & "','" & SqlStr(Me.TextPHONE.Text) & "','" & SqlStr(Me.TextCELL.Text) & "','" & SqlStr(Me.TextBoxEmail.Text) & "','" & SqlStr(Me.txtTit.Text) & "','" & SqlStr(Me.txtSN.Text) & "','" & SqlStr(Me.txtAdd1.Text) & "','" & SqlStr(Me.txtAdd2.Text) & "','" & SqlStr(Me.txtMan1.Text) & "','" & SqlStr(Me.txtAdd11.Text) & "',getdate(),0,'2','" & SqlStr(fw("初步審理中")) & "','','','','','" & SqlStr(Me.TxtH1.Text) & "','" & SqlStr(Me.TxtH2.Text) & "','" & SqlStr(Me.txtTaxNo.Text) & "','','','','','','','','','','" & SqlStr(Me.txtAdd22.Text) & "')"
 
-            ' Any failure here is swallowed. No message appears, the grid is not refreshed and no
-            ' e-mail is sent.
+            ' A failure is shown, and then the grid is not refreshed and no e-mail is sent.
             Try
                 AdoConn1.objCmd.CommandText = msgsql
                 AdoConn1.objCmd.ExecuteNonQuery()
@@ -177,6 +177,7 @@ Public Class frmInvoce0
                 MsgBox_fw("申請成功。" & strNewLine2 & "【注意】若您是上班日申請，我們會於24小時內，" & strNewLine2 & "傳送【手機簡訊】給您，通知您執行下一步驟。", MsgBoxStyle.OkOnly, "")
 
             Catch ex As Exception
+                ShowMsg(Me, ex, Err, "", False)
             End Try
         Else
             MsgBox_fw(MyEvent, MsgBoxStyle.OkOnly, "")
@@ -298,6 +299,7 @@ Public Class frmInvoce0
                 .Rows(i).DefaultCellStyle.BackColor = Color.White
                 .Rows(i).DefaultCellStyle.SelectionBackColor = Color.White
             Next
+            If .CurrentRow Is Nothing Then Exit Sub
             ' First resets every row to white, so only the clicked row keeps the LockColor
             ' highlight that ShowGrid first put on the last row.
             .Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.BackColor = LockColor

@@ -15,7 +15,7 @@ Public Class frmInvoce2
             ShowGrid(-1)
             ms_ttf(Me, "微軟正黑體")
         Catch ex As Exception
-
+            ShowMsg(Me, ex, Err, "", False)
         Finally
             dt.Dispose()
         End Try
@@ -83,9 +83,10 @@ Public Class frmInvoce2
             index1 = DataGridView1.RowCount - 1
         End If
         dt.Dispose()
-        ' Column 2 is 統一編號, the key ShowData searches on; only the first matching record fills the
-        ' text boxes.
-        ShowData(DataGridView1.Rows.Item(index1).Cells(2).Value.ToString())
+        ' An account without applications has no row to show.
+        If DataGridView1.RowCount = 0 Then Exit Sub
+        ' Column 0 is 申裝編號, the key ShowData searches on.
+        ShowData(DataGridView1.Rows.Item(index1).Cells(0).Value.ToString())
         DataGridView1.Rows.Item(index1).DefaultCellStyle.BackColor = LockColor
         DataGridView1.Rows.Item(index1).DefaultCellStyle.SelectionBackColor = LockColor
         DataGridView1.CurrentCell = DataGridView1.Rows.Item(index1).Cells(0)
@@ -96,7 +97,7 @@ Public Class frmInvoce2
 
 
         s1 = ""
-        s1 = "select a.* from cardhome.dbo.EZ電子發票 a where 統一編號='" & Replace(acccount1, "'", "''") & "'"
+        s1 = "select a.* from cardhome.dbo.EZ電子發票 a where 申裝編號='" & Replace(acccount1, "'", "''") & "'"
         AdoConn1.objCmd.CommandText = s1
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
         AdoConn1.objAdapt.Fill(dt)
@@ -127,6 +128,7 @@ Public Class frmInvoce2
 
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         ' Only the user code is required; an empty case number is still written.
         If txtTit.Text.Trim() = "" Then
             MsgBox_fw("請輸入資料。", MsgBoxStyle.OkOnly, "")
@@ -149,7 +151,7 @@ Public Class frmInvoce2
             ShowGrid(DataGridView1.CurrentRow.Index)
 
         Catch ex As Exception
-
+            ShowMsg(Me, ex, Err, "", False)
         End Try
 
     End Sub
@@ -174,16 +176,17 @@ Public Class frmInvoce2
             DataGridView1.Rows.Item(index).DefaultCellStyle.BackColor = Color.White
             DataGridView1.Rows.Item(index).DefaultCellStyle.SelectionBackColor = Color.White
         Next
-
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
 
         DataGridView1.Rows.Item(DataGridView1.CurrentRow.Index).DefaultCellStyle.BackColor = LockColor
         DataGridView1.Rows.Item(DataGridView1.CurrentRow.Index).DefaultCellStyle.SelectionBackColor = LockColor
-        ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString())
+        ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString())
 
 
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         MsgBox_fw("請選擇您要存放檔案的目錄", MsgBoxStyle.OkOnly, "")
 
         Dim c As String

@@ -22,7 +22,7 @@ Public Class frmInvoce32
             ms_ttf(Me, "微軟正黑體")
 
         Catch ex As Exception
-
+            ShowMsg(Me, ex, Err, "", False)
         Finally
             DT.Dispose()
         End Try
@@ -89,14 +89,14 @@ Public Class frmInvoce32
         End With
         DT.Dispose()
         If DataGridView1.Rows.Count > 0 Then
-            If index1 = -1 Then
-                ' An index of -1 means "no row chosen" and selects the last row.
+            If index1 = -1 Or index1 >= DataGridView1.RowCount Then
+                ' An index of -1 means "no row chosen" and selects the last row, as does an index
+                ' whose row has left the result.
                 index1 = DataGridView1.RowCount - 1
 
             End If
-            ' Column 2 is 統一編號. The detail panel is loaded by tax ID, not by the 申裝編號 of the
-            ' chosen row.
-            ShowData(DataGridView1.Rows(index1).Cells(2).Value.ToString)
+            ' Column 0 is 申裝編號, the key the detail panel is loaded by.
+            ShowData(DataGridView1.Rows(index1).Cells(0).Value.ToString)
             DataGridView1.Rows(index1).DefaultCellStyle.BackColor = LockColor
             DataGridView1.Rows(index1).DefaultCellStyle.SelectionBackColor = LockColor
             DataGridView1.CurrentCell = DataGridView1.Rows(index1).Cells(0)
@@ -111,13 +111,11 @@ Public Class frmInvoce32
         Dim DT As New DataTable
         Dim SQLselect As String = ""
         SQLselect = ""
-        ' The lookup is keyed on 統一編號. If several applications share one tax ID, only the first
-        ' row returned fills the panel, which may not be the row highlighted in the grid.
-        SQLselect = "select a.* from cardhome.dbo.EZ電子發票 a where a.統一編號='" & Replace(acccount1, "'", "''") & "'"
+        ' The lookup is keyed on 申裝編號, so the panel shows the application highlighted in the grid.
+        SQLselect = "select a.* from cardhome.dbo.EZ電子發票 a where a.申裝編號='" & Replace(acccount1, "'", "''") & "'"
         AdoConn1.objCmd.CommandText = SQLselect
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
         AdoConn1.objAdapt.Fill(DT)
-        ' This assumes the query returned at least one row. Rows(0) throws when nothing matches.
         TextBox1.Text = DT.Rows(0).Item("使用者登入帳號").ToString.Trim
         TextBox2.Text = DT.Rows(0).Item("使用者登入密碼").ToString.Trim
         TextBox3.Text = DT.Rows(0).Item("傳送帳號").ToString.Trim
@@ -140,6 +138,7 @@ Public Class frmInvoce32
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim strs As String
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         ' All five credential boxes must be filled. If any is blank or only spaces, nothing is
         ' written.
         If TextBox1.Text.Trim = "" Or TextBox2.Text.Trim = "" Or TextBox3.Text.Trim = "" Or TextBox4.Text.Trim = "" Or TextBox5.Text.Trim = "" Then
@@ -164,7 +163,7 @@ Public Class frmInvoce32
                 ShowGrid(DataGridView1.CurrentRow.Index)
 
             Catch ex As Exception
-
+                ShowMsg(Me, ex, Err, "", False)
             End Try
         End If
 
@@ -183,11 +182,12 @@ Public Class frmInvoce32
             DataGridView1.Rows(h).DefaultCellStyle.BackColor = Color.White
             DataGridView1.Rows(h).DefaultCellStyle.SelectionBackColor = Color.White
         Next
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
 
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.BackColor = LockColor
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.SelectionBackColor = LockColor
 
-        ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString)
+        ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString)
 
     End Sub
 
@@ -238,6 +238,7 @@ Public Class frmInvoce32
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim BMSG1 As String = ""
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
 
         ' Column 1 is 發票抬頭, which is quoted in the message text.
         BMSG1 = "EzTooL電子發票:【" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value.ToString & "】請至EzTooL【主畫面】【設定】最下方【電子發票申請進度】執行步驟 5. 註冊、登錄 財政部平台"
@@ -246,10 +247,10 @@ Public Class frmInvoce32
         Dim BRstatuscode As String
         Dim BRmsgid As String
         Dim BMsg As String
-        ' Only the message body is URL-encoded. The phone number is appended exactly as typed.
+        ' The phone number and the message body are URL-encoded.
         checkuser = "http://smexpress.mitake.com.tw:9600/SmSendGet.asp" & _
                             "?encoding=UTF8&username=YOUR_SMS_USERNAME&password=YOUR_SMS_PASSWORD" & _
-                            "&dstaddr=" & TextBoxCELL.Text & "&DestName=idea&dlvtime=&vldtime=300&smbody=" & _
+                            "&dstaddr=" & System.Web.HttpUtility.UrlEncode(TextBoxCELL.Text) & "&DestName=idea&dlvtime=&vldtime=300&smbody=" & _
                             System.Web.HttpUtility.UrlEncode(BMSG1) & _
                             "&response=http://www.portal.example/service/login.aspx"
         BMsg = ""
@@ -332,6 +333,7 @@ Public Class frmInvoce32
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim BMSG1 As String = ""
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
 
         BMSG1 = "EzTooL電子發票:【" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value.ToString & "】請至EzTooL系統【主畫面】【設定】最下方【電子發票申請進度】執行步驟 3.申請工商憑證(數位)"
 
@@ -341,7 +343,7 @@ Public Class frmInvoce32
         Dim BMsg As String
         checkuser = "http://smexpress.mitake.com.tw:9600/SmSendGet.asp" & _
                             "?encoding=UTF8&username=YOUR_SMS_USERNAME&password=YOUR_SMS_PASSWORD" & _
-                            "&dstaddr=" & TextBoxCELL.Text & "&DestName=idea&dlvtime=&vldtime=300&smbody=" & _
+                            "&dstaddr=" & System.Web.HttpUtility.UrlEncode(TextBoxCELL.Text) & "&DestName=idea&dlvtime=&vldtime=300&smbody=" & _
                             System.Web.HttpUtility.UrlEncode(BMSG1) & _
                             "&response=http://www.portal.example/service/login.aspx"
         BMsg = ""
@@ -361,7 +363,7 @@ Public Class frmInvoce32
                 ShowGrid(DataGridView1.CurrentRow.Index)
 
             Catch ex As Exception
-
+                ShowMsg(Me, ex, Err, "", False)
             End Try
 
         Else

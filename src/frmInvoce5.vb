@@ -21,7 +21,7 @@ Public Class frmInvoce5
                 Call ShowGrid()
                 ms_ttf(Me, "微軟正黑體")
             Catch ex As Exception
-
+                ShowMsg(Me, ex, Err, "", False)
             End Try
         End Using
 
@@ -80,8 +80,9 @@ Public Class frmInvoce5
                 Next
             End With
             dt1.Dispose()
-            ' -1 means "no row given", so the last row is selected.
-            If index1 = -1 Then
+            ' -1 means "no row given", so the last row is selected, as it is when the row at the
+            ' index has left the result.
+            If index1 = -1 Or index1 >= DataGridView1.RowCount Then
                 index1 = DataGridView1.RowCount - 1
             End If
 
@@ -144,7 +145,7 @@ Public Class frmInvoce5
                 ' The grid is reloaded and the same row index is selected again.
                 Call ShowGrid(DataGridView1.CurrentRow.Index)
             Catch ex As Exception
-
+                ShowMsg(Me, ex, Err, "", False)
             End Try
 
         End If
@@ -166,6 +167,7 @@ Public Class frmInvoce5
             DataGridView1.Rows(i).DefaultCellStyle.BackColor = Color.White
             DataGridView1.Rows(i).DefaultCellStyle.SelectionBackColor = Color.White
         Next
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.BackColor = LockColor
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.SelectionBackColor = LockColor
 

@@ -32,6 +32,7 @@ Public Class frmInvoce6
             ShowGrid(-1)
             ms_ttf(Me, "微軟正黑體")
         Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
         Finally
             dt.Dispose()
         End Try
@@ -90,8 +91,8 @@ Public Class frmInvoce6
         End With
         dt1.Dispose()
         If DataGridView1.Rows.Count > 0 Then
-            If index1 = -1 Then index1 = DataGridView1.RowCount - 1
-            ShowData(DataGridView1.Rows(index1).Cells(2).Value.ToString)
+            If index1 = -1 Or index1 >= DataGridView1.RowCount Then index1 = DataGridView1.RowCount - 1
+            ShowData(DataGridView1.Rows(index1).Cells(0).Value.ToString)
             DataGridView1.Rows(index1).DefaultCellStyle.BackColor = Fun_Days.LockColor
             DataGridView1.Rows(index1).DefaultCellStyle.SelectionBackColor = Fun_Days.LockColor
             DataGridView1.CurrentCell = DataGridView1.Rows(index1).Cells(0)
@@ -101,7 +102,7 @@ Public Class frmInvoce6
     Private Sub ShowData(ByVal acccount1 As String)
         Dim dt1 As New DataTable
         Dim str1 As String = ""
-        str1 = "select a.* from cardhome.dbo.EZ電子發票 a where a.統一編號='" & SqlText(acccount1) & "'"
+        str1 = "select a.* from cardhome.dbo.EZ電子發票 a where a.申裝編號='" & SqlText(acccount1) & "'"
 
         AdoConn1.objCmd.CommandText = str1
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
@@ -117,6 +118,7 @@ Public Class frmInvoce6
 
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim str1 As String = " update cardhome.dbo.EZ電子發票 set 目前步驟='5.4',摘要='註冊EzTooL電子發票平台' where" & _
         " 申裝編號 ='" & SqlText(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString) & "'"
         Try
@@ -125,6 +127,7 @@ Public Class frmInvoce6
             MsgBox_fw("更新成功。", MsgBoxStyle.OkOnly, "")
             ShowGrid(DataGridView1.CurrentRow.Index)
         Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
         End Try
 
     End Sub
@@ -143,10 +146,11 @@ Public Class frmInvoce6
             DataGridView1.Rows(I).DefaultCellStyle.BackColor = Color.White
             DataGridView1.Rows(I).DefaultCellStyle.SelectionBackColor = Color.White
         Next
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.BackColor = Fun_Days.LockColor
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.SelectionBackColor = Fun_Days.LockColor
 
-        ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString)
+        ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString)
     End Sub
 
 
@@ -179,7 +183,7 @@ Public Class frmInvoce6
     Private Sub PrDownSys_CloseExe_Http()
         Dim inXmlfile1 As String = ""
         Dim XmlMsg1 As String
-
+        Dim leOk As Boolean = False
         Dim new_line As String = ""
         Try
 
@@ -193,11 +197,14 @@ Public Class frmInvoce6
             Else
                 down_load_file()
             End If
+            leOk = True
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "", False)
         Finally
             ProgressBar1.Visible = False
-            If ZipFileX(str檔案暫存位置, Fun_Days.Apppath & "\EINV\", XmlMsg1) Then
+            ' A failed download has been reported above; its archive is not unpacked.
+            If Not leOk Then
+            ElseIf ZipFileX(str檔案暫存位置, Fun_Days.Apppath & "\EINV\", XmlMsg1) Then
                 System.Diagnostics.Process.Start("explorer.exe", "/select, " & Fun_Days.Apppath & "\EINV\AESKEY\genKey.bat")
             Else
                 MsgBox_fw("解壓失敗" & strNewLine2 & XmlMsg1, MsgBoxStyle.OkOnly, "")
@@ -211,36 +218,38 @@ Public Class frmInvoce6
         Me.Refresh()
         Dim NetStream As Stream = Nothing
         Dim myWebRequest As HttpWebRequest = DirectCast(WebRequest.Create(strURL), HttpWebRequest)
-        Dim myWebResponse As HttpWebResponse = DirectCast(myWebRequest.GetResponse, HttpWebResponse)
+        ' The response, its stream and the file are closed on every path, an error included.
+        Using myWebResponse As HttpWebResponse = DirectCast(myWebRequest.GetResponse, HttpWebResponse)
 
-        Dim lFileSize As Long = myWebResponse.ContentLength
-        If ProgressBar1 IsNot Nothing Then
-            ProgressBar1.Maximum = lFileSize + 1
-            Application.DoEvents()
-        End If
-        NetStream = myWebResponse.GetResponseStream
-        Dim fs As Stream = New FileStream(str檔案暫存位置, FileMode.Create)
-
-        Dim lReadFileSize As Long = 0
-
-        Dim buffer As Byte() = New Byte(1023) {}
-        Dim size As Integer = NetStream.Read(buffer, 0, buffer.Length)
-        Do While (size > 0)
-            lReadFileSize = lReadFileSize + size
-            Application.DoEvents()
-            fs.Write(buffer, 0, size)
-
-
+            Dim lFileSize As Long = myWebResponse.ContentLength
             If ProgressBar1 IsNot Nothing Then
-                ProgressBar1.Value = lReadFileSize
+                ProgressBar1.Maximum = lFileSize + 1
                 Application.DoEvents()
             End If
-            size = NetStream.Read(buffer, 0, buffer.Length)
-            Application.DoEvents()
-        Loop
+            NetStream = myWebResponse.GetResponseStream
+            Using fs As Stream = New FileStream(str檔案暫存位置, FileMode.Create)
 
-        fs.Close()
-        NetStream.Close()
+                Dim lReadFileSize As Long = 0
+
+                Dim buffer As Byte() = New Byte(1023) {}
+                Dim size As Integer = NetStream.Read(buffer, 0, buffer.Length)
+                Do While (size > 0)
+                    lReadFileSize = lReadFileSize + size
+                    Application.DoEvents()
+                    fs.Write(buffer, 0, size)
+
+
+                    If ProgressBar1 IsNot Nothing Then
+                        ProgressBar1.Value = lReadFileSize
+                        Application.DoEvents()
+                    End If
+                    size = NetStream.Read(buffer, 0, buffer.Length)
+                    Application.DoEvents()
+                Loop
+
+            End Using
+            NetStream.Close()
+        End Using
         If My.Computer.FileSystem.FileExists(str檔案暫存位置) = True Then
             infoReader = My.Computer.FileSystem.GetFileInfo(str檔案暫存位置)
             filesizeMain = infoReader.Length
@@ -260,6 +269,7 @@ Public Class frmInvoce6
     End Sub
 
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         If txtTit.Text.Trim = "" Then
             MsgBox_fw("請輸入資料。", MsgBoxStyle.OkOnly, "")
             Exit Sub
@@ -272,6 +282,7 @@ Public Class frmInvoce6
             MsgBox_fw("更新成功。", MsgBoxStyle.OkOnly, "")
             ShowGrid(DataGridView1.CurrentRow.Index)
         Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
         End Try
     End Sub
 

@@ -25,7 +25,7 @@ Public Class frmInvoce7
             Call ShowGrid()
             Call ms_ttf(Me, "微軟正黑體")
         Catch ex As Exception
-
+            ShowMsg(Me, ex, Err, "", False)
         Finally
             mTable.Dispose()
         End Try
@@ -88,12 +88,12 @@ Public Class frmInvoce7
         End With
         tbl.Dispose()
         If DataGridView1.Rows.Count > 0 Then
-            ' An index of -1 means "none given", so the last row is picked. Any other index must
-            ' still exist after the refresh.
-            If index1 = -1 Then
+            ' An index of -1 means "none given", so the last row is picked, as it is when the row
+            ' at the index has left the result.
+            If index1 = -1 Or index1 >= DataGridView1.RowCount Then
                 index1 = DataGridView1.RowCount - 1
             End If
-            Call ShowData(DataGridView1.Rows(index1).Cells(2).Value.ToString)
+            Call ShowData(DataGridView1.Rows(index1).Cells(0).Value.ToString)
             DataGridView1.Rows(index1).DefaultCellStyle.BackColor = LockColor
             DataGridView1.Rows(index1).DefaultCellStyle.SelectionBackColor = LockColor
             DataGridView1.CurrentCell = DataGridView1.Rows(index1).Cells(0)
@@ -105,12 +105,11 @@ Public Class frmInvoce7
         Dim str As String = ""
         str = ""
         str = "select a.* from cardhome.dbo.EZ電子發票 a " & _
-            " where a.統一編號='" & acccount1.Replace("'", "''") & "'"
+            " where a.申裝編號='" & acccount1.Replace("'", "''") & "'"
         AdoConn1.objCmd.CommandText = str
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
         AdoConn1.objAdapt.Fill(tbl)
-        ' Rows(0) requires at least one row for this tax ID. With several rows, only the first
-        ' one's scanned content is shown.
+        ' Keyed by 申裝編號, so the scanned content is that of the chosen application.
         txtTit.Text = tbl.Rows(0).Item("發票樣章").ToString.Trim
         tbl.Dispose()
     End Sub
@@ -123,6 +122,12 @@ Public Class frmInvoce7
         Dim str As String = ""
         Dim gg As String = ""
         Dim filepath As String = ""
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
+        ' Without a chosen image the old one is kept and the step stays as it is.
+        If Not My.Computer.FileSystem.FileExists(lblFile.Text.Trim) Then
+            MsgBox_fw("請先選取檔案!!", MsgBoxStyle.OkOnly, "")
+            Exit Sub
+        End If
         gg = lblFile.Text.Trim
         gg = gg.Remove(0, gg.LastIndexOf("\") + 1)
 
@@ -159,7 +164,7 @@ Public Class frmInvoce7
             MsgBox_fw("更新成功。", MsgBoxStyle.OkOnly, "")
             Call ShowGrid(DataGridView1.CurrentRow.Index)
         Catch ex As Exception
-
+            ShowMsg(Me, ex, Err, "", False)
         End Try
 
     End Sub
@@ -180,10 +185,11 @@ Public Class frmInvoce7
             DataGridView1.Rows(i).DefaultCellStyle.BackColor = Color.White
             DataGridView1.Rows(i).DefaultCellStyle.SelectionBackColor = Color.White
         Next
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
 
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.BackColor = LockColor
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.SelectionBackColor = LockColor
-        ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString)
+        ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString)
     End Sub
 
     Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
@@ -226,7 +232,7 @@ Public Class frmInvoce7
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         ' Saving the scanned QR content moves the applicant to step 5.5.
         Dim str As String = " update cardhome.dbo.EZ電子發票 set 發票樣章 ='" & txtTit.Text.Trim.Replace("'", "''") & "', 目前步驟='5.5',摘要='列印發票樣章' " & _
                        " where 申裝編號 ='" & _
@@ -237,7 +243,7 @@ Public Class frmInvoce7
             MsgBox_fw("更新成功。", MsgBoxStyle.OkOnly, "")
             Call ShowGrid(DataGridView1.CurrentRow.Index)
         Catch ex As Exception
-
+            ShowMsg(Me, ex, Err, "", False)
         End Try
 
     End Sub

@@ -25,7 +25,7 @@ Public Class frmInvoce8
             Call ShowGrid()
             ms_ttf(Me, "微軟正黑體")
         Catch ex As Exception
-
+            ShowMsg(Me, ex, Err, "", False)
         Finally
             trs.Dispose()
 
@@ -96,13 +96,13 @@ Public Class frmInvoce8
         End With
         dt2.Dispose()
         If DataGridView1.Rows.Count > 0 Then
-            ' An index of -1 means "no choice" and selects the last row.
-            If index1 = -1 Then
+            ' An index of -1 means "no choice" and selects the last row, as does an index whose row
+            ' has left the list.
+            If index1 = -1 Or index1 >= DataGridView1.RowCount Then
                 index1 = DataGridView1.RowCount - 1
             End If
-            ' ShowData reads Rows(0) of its result, so a tax ID with no matching record throws
-            ' here.
-            Call ShowData(DataGridView1.Rows(index1).Cells(2).Value.ToString())
+            ' ShowData looks the application up by its 申裝編號 (column 0).
+            Call ShowData(DataGridView1.Rows(index1).Cells(0).Value.ToString())
             ' Selection colour is set equal to the back colour so the highlight stays visible
             ' while the row is selected.
             DataGridView1.Rows(index1).DefaultCellStyle.BackColor = LockColor
@@ -118,12 +118,11 @@ Public Class frmInvoce8
         Dim dt3 As New DataTable
         Dim strcmd As String = ""
         strcmd = ""
-        strcmd = "select a.* from cardhome.dbo.EZ電子發票 a where a.統一編號='" & Replace(acccount1, "'", "''") & "'"
+        strcmd = "select a.* from cardhome.dbo.EZ電子發票 a where a.申裝編號='" & Replace(acccount1, "'", "''") & "'"
 
         AdoConn1.objCmd.CommandText = strcmd
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
         AdoConn1.objAdapt.Fill(dt3)
-        ' When several applications share a tax ID, only the first row's phone is shown.
         TextBoxCELL.Text = dt3.Rows(0).Item("行動電話").ToString.Trim
         dt3.Dispose()
     End Sub
@@ -135,13 +134,18 @@ Public Class frmInvoce8
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim STR_File As String = ""
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
+        ' Without a chosen report the stored one is kept and the step stays as it is.
+        If Not My.Computer.FileSystem.FileExists(lblFile.Text.Trim) Then
+            MsgBox_fw("請先選取檔案!!", MsgBoxStyle.OkOnly, "")
+            Exit Sub
+        End If
         Dim inifile As String = lblFile.Text.Trim.Remove(0, lblFile.Text.Trim.LastIndexOf("\") + 1)
 
         Dim EPATH As String = ""
         EPATH = E_PATH(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString)
         Dim Strcmd As String
-        ' The old copy is deleted before copying. If the chosen file is missing or the box is
-        ' empty, no report is left for this tax ID.
+        ' The old copy is deleted before the chosen file is copied in its place.
         If My.Computer.FileSystem.FileExists(EPATH & "\" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString & "Turnkey.docx") Then
             My.Computer.FileSystem.DeleteFile(EPATH & "\" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString & "Turnkey.docx")
         End If
@@ -153,8 +157,7 @@ Public Class frmInvoce8
         End If
 
 
-        ' Runs whether or not a file was copied. The update is keyed by 申裝編號 (cell 0), while the
-        ' file name uses the tax ID (cell 2).
+        ' The update is keyed by 申裝編號 (cell 0), while the file name uses the tax ID (cell 2).
         Strcmd = " update cardhome.dbo.EZ電子發票 set 目前步驟='5.7',摘要='發票列印自我檢測' where 申裝編號 ='" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString & "'"
 
         Try
@@ -162,11 +165,10 @@ Public Class frmInvoce8
             AdoConn1.objCmd.ExecuteNonQuery()
             MsgBox_fw("更新成功。", MsgBoxStyle.OkOnly, "")
             ' Reselects by position, not by key. With a step filter active, the updated row leaves
-            ' the list, so the same index may point at another row or out of range; the Catch
-            ' below absorbs that.
+            ' the list, so the same index may point at another row or past the end (the last row).
             Call ShowGrid(DataGridView1.CurrentRow.Index)
         Catch x As System.Exception
-
+            ShowMsg(Me, x, Err, "", False)
         End Try
 
     End Sub
@@ -174,6 +176,7 @@ Public Class frmInvoce8
     Private Sub LinkOterPay_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkOterPay.LinkClicked
         Dim FilePATH As String = ""
         Dim txttype2 As String = ""
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         FilePATH = E_PATH(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString)
         txttype2 = "explorer.exe"
         ' Opens Explorer with the tax ID's .csv file highlighted in the folder given by E_PATH.
@@ -190,9 +193,10 @@ Public Class frmInvoce8
             DataGridView1.Rows(int1).DefaultCellStyle.SelectionBackColor = Color.White
 
         Next
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.BackColor = LockColor
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.SelectionBackColor = LockColor
-        Me.ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString)
+        Me.ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString)
 
     End Sub
 
@@ -247,10 +251,11 @@ Public Class frmInvoce8
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         '-----------簡訊通知上線檢測----------------
         Dim BT_msg As String = ""
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         BT_msg = "EzTooL電子發票:【" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value.ToString & "】請至EzTooL系統【主畫面】【設定】最下方【電子發票申請進度】執行步驟 6.申請正式字軌"
         Dim Url As String = ""
-        ' The body is URL-encoded to match encoding=UTF8. The phone number is inserted as typed.
-        Url = "http://smexpress.mitake.com.tw:9600/SmSendGet.asp?encoding=UTF8&username=YOUR_SMS_USERNAME&password=YOUR_SMS_PASSWORD&dstaddr=" & Me.TextBoxCELL.Text & "&DestName=idea&dlvtime=&vldtime=300&smbody=" & System.Web.HttpUtility.UrlEncode(BT_msg) & "&response=http://portal.example/login.aspx"
+        ' The phone number and the body are URL-encoded; the body to match encoding=UTF8.
+        Url = "http://smexpress.mitake.com.tw:9600/SmSendGet.asp?encoding=UTF8&username=YOUR_SMS_USERNAME&password=YOUR_SMS_PASSWORD&dstaddr=" & System.Web.HttpUtility.UrlEncode(Me.TextBoxCELL.Text) & "&DestName=idea&dlvtime=&vldtime=300&smbody=" & System.Web.HttpUtility.UrlEncode(BT_msg) & "&response=http://portal.example/login.aspx"
 
         Dim msgid As String = ""
         Dim msg_str As String = ""
@@ -266,7 +271,7 @@ Public Class frmInvoce8
                 MsgBox_fw("傳送成功。", MsgBoxStyle.OkOnly, "")
                 Call ShowGrid(DataGridView1.CurrentRow.Index)
             Catch x As System.Exception
-
+                ShowMsg(Me, x, Err, "", False)
             End Try
         Else
             MsgBox_fw("傳送失敗。", MsgBoxStyle.OkOnly, "")

@@ -19,6 +19,7 @@ Public Class frmInvoceB
                 Call ms_ttf(Me, "微軟正黑體") '最後換,不能中斷
             End With
         Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
         Finally
             myDT.Dispose()
         End Try
@@ -69,11 +70,11 @@ Public Class frmInvoceB
                 End Select
             Next
         End With
-        ' An index of -1 means "use the last row". With no rows the index stays -1 and Rows(-1)
-        ' throws.
+        ' An index of -1 means "use the last row". With no rows there is no row to mark.
         If index1 = -1 Then index1 = DataGridView1.RowCount - 1
         myDT.Dispose()
-        Call ShowData(DataGridView1.Rows(index1).Cells(2).Value.ToString)
+        If DataGridView1.RowCount = 0 Then Exit Sub
+        Call ShowData(DataGridView1.Rows(index1).Cells(0).Value.ToString)
         DataGridView1.Rows(index1).DefaultCellStyle.BackColor = LockColor
         DataGridView1.Rows(index1).DefaultCellStyle.SelectionBackColor = LockColor
         DataGridView1.CurrentCell = DataGridView1.Rows(index1).Cells(0)
@@ -83,12 +84,11 @@ Public Class frmInvoceB
         Dim myDT As DataTable = New DataTable
         Mystring = ""
         Mystring = "select a.* from cardhome.dbo.EZ電子發票 a where " & _
-        "a.統一編號='" & Replace(acccount1, "'", "''") & "'"
+        "a.申裝編號='" & Replace(acccount1, "'", "''") & "'"
         AdoConn1.objCmd.CommandText = Mystring
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
         AdoConn1.objAdapt.Fill(myDT)
-        ' Throws if no row matches the tax ID. If several rows share it, the first row's title is
-        ' used.
+        ' Keyed by 申裝編號, so the title is that of the chosen application.
         Button1.Text = myDT.Rows(0).Item("發票抬頭").ToString.Trim & " 登錄完成"
 
         myDT.Dispose()
@@ -105,6 +105,7 @@ Public Class frmInvoceB
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         Dim sql1 As String
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         ' The step is stored as the text '7', and the row is picked by the 申裝編號 in column 0 of
         ' the current row.
         sql1 = " update cardhome.dbo.EZ電子發票 set 目前步驟='7',摘要='登錄正式大平台'" & _
@@ -116,7 +117,7 @@ Public Class frmInvoceB
             Fun_Days.MsgBox_fw("更新成功。", MsgBoxStyle.OkOnly, "")
             Call ShowGrid(DataGridView1.CurrentRow.Index)
         Catch ex As Exception
-
+            ShowMsg(Me, ex, Err, "", False)
         End Try
     End Sub
 
@@ -131,9 +132,10 @@ Public Class frmInvoceB
             DataGridView1.Rows(i).DefaultCellStyle.BackColor = Color.White
             DataGridView1.Rows(i).DefaultCellStyle.SelectionBackColor = Color.White
         Next
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.BackColor = LockColor
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.SelectionBackColor = LockColor
-        ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString)
+        ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString)
     End Sub
 
     Private Sub LinkLabel4_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked

@@ -53,6 +53,7 @@ Public Class frmInvoceC
             ShowGrid(0)
             Call ms_ttf(Me, "微軟正黑體")
         Catch ex As System.Exception
+            Call ShowMsg(Me, ex, Err, "", False)
             Exit Sub
         Finally
             tmp11.Dispose()
@@ -169,6 +170,7 @@ Public Class frmInvoceC
 
 
         Try
+            X1 = Nothing
             Call PubOpenExcelApplication(X1)
             Call PubOpenExcel(X1, lblFile.Text)
             X1.Visible = False
@@ -177,6 +179,8 @@ Public Class frmInvoceC
             X1.Cells.Select()
         Catch ex As Exception
             Call ShowMsg(Me, ex, Err, "", False)
+            ' A started spreadsheet application that could not open the file is closed again.
+            If X1 IsNot Nothing Then X1.Quit()
             Exit Sub
         End Try
 
@@ -272,8 +276,8 @@ Public Class frmInvoceC
                         Err.Description = e2
                         Err.Raise(1)
                     Else
-                        ' One successful row is enough for the completion message. When that
-                        ' message is shown, the collected failures in msg11 are not displayed.
+                        ' One successful row is enough for the completion message, which also
+                        ' lists the failures collected in msg11.
                         yy11 = True
                     End If
 
@@ -283,7 +287,7 @@ Public Class frmInvoceC
                 End Try
             Next
             If yy11 Then
-                MsgBox_fw("電子發票取號設定完成", MsgBoxStyle.OkOnly, "EzTooL電子發票")
+                MsgBox_fw("電子發票取號設定完成" & If(msg11 = "", "", vbCrLf2 & msg11), MsgBoxStyle.OkOnly, "EzTooL電子發票")
             Else
                 MsgBox_fw("無資料設定成功." & vbCrLf2 & msg11, MsgBoxStyle.OkOnly, "")
             End If
@@ -309,6 +313,7 @@ Public Class frmInvoceC
             DataGridView1.Rows(j).DefaultCellStyle.BackColor = Color.White
             DataGridView1.Rows(j).DefaultCellStyle.SelectionBackColor = Color.White
         Next
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.BackColor = LockColor
         DataGridView1.Rows(DataGridView1.CurrentRow.Index).DefaultCellStyle.SelectionBackColor = LockColor
         Call ShowData(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString()) '顯示

@@ -13,10 +13,10 @@ Module fun_Module1
     ' [in] lpFileName (String) INI 檔名	要讀取的 INI 檔名，可省略，缺省時為 WIN.INI。
     ' 傳回值:傳回實際讀取的位元組數，若為零，表示讀取失敗。
 
-    Public Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As UInteger, ByVal lpFileName As String) As UInteger
+    Public Declare Unicode Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringW" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As UInteger, ByVal lpFileName As String) As UInteger
     ''' <summary>
-    ''' Both calls use the ANSI entry points, so section, key and value pass through the system code
-    ''' page.
+    ''' The read uses the Unicode entry point, whose count is in characters; the write uses the ANSI
+    ''' one, so section, key and value pass through the system code page.
     ''' </summary>
     Public Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Long
 

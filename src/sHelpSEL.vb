@@ -89,7 +89,7 @@ Public Class sHelpSEL
                             Case "L"
                                 .Columns(i).DefaultCellStyle.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
                             Case "R"
-                                .Columns(i).DefaultCellStyle.Alignment = System.Windows.Forms.DataGridViewContentAlignment.BottomRight
+                                .Columns(i).DefaultCellStyle.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
                             Case "C"
                                 .Columns(i).DefaultCellStyle.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
                             Case Else
@@ -112,7 +112,7 @@ Public Class sHelpSEL
                 If iVisibleColumNum = 1 Then
                     ' With one visible column, that column is stretched to nearly the full grid
                     ' width.
-                    .Columns(0).Width = (DataGridView1.Width - 50)
+                    .Columns(Array.IndexOf(lGrFldVisible, True)).Width = (DataGridView1.Width - 50)
                 End If
 
                 '(20150813)加上SQL欄位標示.

@@ -20,19 +20,20 @@ Public Class FoundationTests
     End Sub
 
     ''' <summary>
-    ''' Starts the afrmTest entry on the connection string that change makes; returns what its message boxes said.
+    ''' Starts the entry (whose form is T) on the connection string that change makes; returns what its
+    ''' message boxes said, and "&lt;entry&gt; opened" once its form has opened.
     ''' </summary>
-    Private Shared Function StartAfrmTest(ByVal change As Func(Of String, String)) As String
+    Friend Shared Function StartEntry(Of T As Form)(ByVal entry As String, ByVal change As Func(Of String, String)) As String
         Dim settings = BRASANOR.My.MySettings.Default
         Dim good As String = settings.ConnectionString
         settings("ConnectionString") = change(good)
         Try
             Using drv As New UiDriver(20)
-                drv.Run(Of afrmTest)(Sub(f)
-                                         drv.Messages.Add("afrmTest opened")
-                                         f.Close()
-                                     End Sub)
-                Start.Main({"afrmTest"})
+                drv.Run(Of T)(Sub(f)
+                                  drv.Messages.Add(entry & " opened")
+                                  f.Close()
+                              End Sub)
+                Start.Main({entry})
                 Return drv.Said
             End Using
         Finally
@@ -42,13 +43,13 @@ Public Class FoundationTests
 
     <Fact>
     Public Sub StartShowsOpensMessageWhenTheDatabaseRefuses()
-        Assert.Contains("password", StartAfrmTest(Function(s) s.Replace("Password=", "Password=wrong")), StringComparison.OrdinalIgnoreCase)
+        Assert.Contains("password", StartEntry(Of afrmTest)("afrmTest", Function(s) s.Replace("Password=", "Password=wrong")), StringComparison.OrdinalIgnoreCase)
     End Sub
 
     <Fact>
     Public Sub StartShowsTheMessageOfAnEntryWhoseTableCannotBeRead()
         ' With only dbo searched, TBA021 is not found: afrmTest never opens and returns the error.
-        Assert.Equal("relation ""tba021"" does not exist", StartAfrmTest(Function(s) s & ";Search Path=dbo"))
+        Assert.Equal("relation ""tba021"" does not exist", StartEntry(Of afrmTest)("afrmTest", Function(s) s & ";Search Path=dbo"))
     End Sub
 
     <Fact>

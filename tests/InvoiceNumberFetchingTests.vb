@@ -92,4 +92,11 @@ Public Class InvoiceNumberFetchingTests
         Assert.Equal("無資料設定成功." & vbCrLf2 & "發票起號大於迄號。" & vbCrLf, said)
         Assert.Empty(Recorded())
     End Sub
+
+    <Fact>
+    Public Sub ALoadThatFailsIsReported()
+        ' With only dbo searched, the options table TBA001 is not found.
+        Assert.Equal("relation ""tba001"" does not exist" & vbLf & "frmInvoceC opened",
+                     FoundationTests.StartEntry(Of frmInvoceC)("frmInvoceC", Function(s) s & ";Search Path=dbo"))
+    End Sub
 End Class

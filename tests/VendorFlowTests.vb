@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.IO.Compression
+Imports System.Reflection
 
 ''' <summary>
 ''' The vendor's flow: frmInvoce00 opened as the start opens it, each step opened by its launcher button.
@@ -36,6 +37,14 @@ Public Class VendorFlowTests
     Private Shared Function GridTaxIds(ByVal grid As DataGridView) As String
         Return String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(2).Value.ToString))
     End Function
+
+    ''' <summary>
+    ''' Clicks row i of the grid, as a user does.
+    ''' </summary>
+    Private Shared Sub Pick(ByVal grid As DataGridView, ByVal i As Integer)
+        grid.CurrentCell = grid.Rows(i).Cells(0)
+        grid.GetType().GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(0, i)})
+    End Sub
 
     ''' <summary>
     ''' Queues: click the launcher button, run work in the step it opens, close the step.
@@ -343,5 +352,195 @@ Public Class VendorFlowTests
         End Using
         Assert.Equal(a, byKeyword)
         Assert.Equal(b, byStage)
+    End Sub
+
+    <Fact>
+    Public Sub EachStepShowsTheChosenOfTwoApplicationsSharingATaxId()
+        Dim sn As String = NewApplication("4")
+        Db.Exec("update cardhome.dbo.EZ電子發票 set 使用者登入帳號='first',AESKEY='AAAA',發票樣章='**first' where 統一編號=?", sn)
+        Db.Exec("insert into cardhome.dbo.EZ電子發票 (申裝編號,企業帳號,發票抬頭,統一編號,行動電話,目前步驟,使用者登入帳號,AESKEY,發票樣章) values (?,?,?,?,?,?,?,?,?)",
+                "I5-" & sn & "b", Company, "五號分店" & sn, sn, "0922222222", "4", "second", "BBBB", "**second")
+        Dim shown As New List(Of String)
+        Dim both = Sub(grid As DataGridView, panel As Func(Of String))
+                       For i As Integer = 0 To 1
+                           Pick(grid, i)
+                           shown.Add(panel())
+                       Next
+                   End Sub
+        Using drv As New UiDriver
+            InStep(Of frmInvoce32)(drv, Function(f) f.Button1,
+                                   Sub(s)
+                                       s.TextBoxKEY.Text = sn
+                                       s.Button2.PerformClick()
+                                       both(s.DataGridView1, Function() s.TextBox1.Text & " " & s.TextBoxCELL.Text)
+                                   End Sub)
+            InStep(Of frmInvoce6)(drv, Function(f) f.Button7,
+                                  Sub(s)
+                                      s.TextBox1.Text = sn
+                                      s.Button4.PerformClick()
+                                      both(s.DataGridView1, Function() s.txtTit.Text)
+                                  End Sub)
+            InStep(Of frmInvoce7)(drv, Function(f) f.Button8,
+                                  Sub(s)
+                                      s.TextBox1.Text = sn
+                                      s.Button4.PerformClick()
+                                      both(s.DataGridView1, Function() s.txtTit.Text)
+                                  End Sub)
+            InStep(Of frmInvoce8)(drv, Function(f) f.Button9,
+                                  Sub(s)
+                                      s.TextBox1.Text = sn
+                                      s.Button4.PerformClick()
+                                      both(s.DataGridView1, Function() s.TextBoxCELL.Text)
+                                  End Sub)
+            Launch(drv)
+        End Using
+        Assert.Equal({"first 0912345678", "second 0922222222", "AAAA", "BBBB", "**first", "**second", "0912345678", "0922222222"}, shown)
+    End Sub
+
+    <Fact>
+    Public Sub ASaveThatFailsIsReportedAndLeavesTheStage()
+        Dim sn As String = NewApplication("4")
+        Dim chosen As String = Path.Combine(Path.GetTempPath(), "issue5-chosen.png")
+        File.WriteAllBytes(chosen, {137, 80, 78, 71, 13, 10, 26, 10})
+        ' Each save runs while the database connection is lost.
+        Dim lost = Sub(save As Action)
+                       Fun_Days.AdoConn1.Cn.Close()
+                       Try
+                           save()
+                       Finally
+                           Fun_Days.AdoConn1.Cn.Open()
+                       End Try
+                   End Sub
+        Using drv As New UiDriver
+            InStep(Of frmInvoce32)(drv, Function(f) f.Button1,
+                                   Sub(s)
+                                       s.TextBoxKEY.Text = sn
+                                       s.Button2.PerformClick()
+                                       s.TextBox1.Text = "u1" : s.TextBox2.Text = "p1" : s.TextBox3.Text = "u2"
+                                       s.TextBox4.Text = "p2" : s.TextBox5.Text = "R01"
+                                       lost(AddressOf s.Button1.PerformClick)
+                                       lost(AddressOf s.Button4.PerformClick)
+                                   End Sub)
+            InStep(Of frmInvoce5)(drv, Function(f) f.Button5,
+                                  Sub(s)
+                                      s.TextBox1.Text = sn
+                                      s.Button2.PerformClick()
+                                      lost(AddressOf s.Button1.PerformClick)
+                                  End Sub)
+            InStep(Of frmInvoce6)(drv, Function(f) f.Button7,
+                                  Sub(s)
+                                      s.TextBox1.Text = sn
+                                      s.Button4.PerformClick()
+                                      s.txtTit.Text = "0A1B2C3D4E5F"
+                                      lost(AddressOf s.Button3.PerformClick)
+                                      lost(AddressOf s.Button1.PerformClick)
+                                  End Sub)
+            InStep(Of frmInvoce7)(drv, Function(f) f.Button8,
+                                  Sub(s)
+                                      s.TextBox1.Text = sn
+                                      s.Button4.PerformClick()
+                                      lost(AddressOf s.Button3.PerformClick)
+                                      s.lblFile.Text = chosen
+                                      lost(AddressOf s.Button1.PerformClick)
+                                  End Sub)
+            InStep(Of frmInvoce8)(drv, Function(f) f.Button9,
+                                  Sub(s)
+                                      s.TextBox1.Text = sn
+                                      s.Button4.PerformClick()
+                                      s.lblFile.Text = chosen
+                                      lost(AddressOf s.Button1.PerformClick)
+                                      lost(AddressOf s.Button2.PerformClick)
+                                  End Sub)
+            InStep(Of frmInvoceB)(drv, Function(f) f.ButtonINV7, Sub(s) lost(AddressOf s.Button1.PerformClick))
+            Launch(drv)
+            Assert.Equal(Enumerable.Repeat("ExecuteNonQuery: Connection property has not been initialized or the connection is not open.", 10), drv.Messages)
+        End Using
+        Assert.Equal("4|初步審理中", Row(sn, "目前步驟,摘要"))
+    End Sub
+
+    <Fact>
+    Public Sub WithNoApplicationFoundTheStepButtonsDoNothing()
+        Dim chosen As String = Path.Combine(Path.GetTempPath(), "issue5-chosen.png")
+        File.WriteAllBytes(chosen, {137, 80, 78, 71, 13, 10, 26, 10})
+        Dim failed As New List(Of String)
+        Dim press = Sub(click As Action)
+                        Try
+                            click()
+                        Catch ex As Exception
+                            failed.Add(ex.ToString())
+                        End Try
+                    End Sub
+        Const Nobody As String = "no such application"
+        Using drv As New UiDriver
+            InStep(Of frmInvoce32)(drv, Function(f) f.Button1,
+                                   Sub(s)
+                                       s.TextBoxKEY.Text = Nobody
+                                       s.Button2.PerformClick()
+                                       s.TextBox1.Text = "u1" : s.TextBox2.Text = "p1" : s.TextBox3.Text = "u2"
+                                       s.TextBox4.Text = "p2" : s.TextBox5.Text = "R01"
+                                       press(AddressOf s.Button1.PerformClick)
+                                       press(AddressOf s.Button3.PerformClick)
+                                       press(AddressOf s.Button4.PerformClick)
+                                   End Sub)
+            InStep(Of frmInvoce6)(drv, Function(f) f.Button7,
+                                  Sub(s)
+                                      s.TextBox1.Text = Nobody
+                                      s.Button4.PerformClick()
+                                      s.txtTit.Text = "0A1B2C3D4E5F"
+                                      press(AddressOf s.Button1.PerformClick)
+                                      press(AddressOf s.Button3.PerformClick)
+                                  End Sub)
+            InStep(Of frmInvoce7)(drv, Function(f) f.Button8,
+                                  Sub(s)
+                                      s.TextBox1.Text = Nobody
+                                      s.Button4.PerformClick()
+                                      s.lblFile.Text = chosen
+                                      press(AddressOf s.Button1.PerformClick)
+                                      press(AddressOf s.Button3.PerformClick)
+                                  End Sub)
+            InStep(Of frmInvoce8)(drv, Function(f) f.Button9,
+                                  Sub(s)
+                                      s.TextBox1.Text = Nobody
+                                      s.Button4.PerformClick()
+                                      s.lblFile.Text = chosen
+                                      press(AddressOf s.Button1.PerformClick)
+                                      press(AddressOf s.Button2.PerformClick)
+                                      press(Sub() s.LinkOterPay.GetType().GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(s.LinkOterPay, {New LinkLabelLinkClickedEventArgs(s.LinkOterPay.Links(0))}))
+                                  End Sub)
+            ' The company has no applications at all.
+            InStep(Of frmInvoceB)(drv, Function(f) f.ButtonINV7, Sub(s) press(AddressOf s.Button1.PerformClick))
+            Launch(drv)
+            Assert.Equal("", drv.Said)
+        End Using
+        Assert.Empty(failed)
+    End Sub
+
+    <Fact>
+    Public Sub AnUploadWithNoFileChosenKeepsTheStoredFileAndTheStage()
+        Dim decoded As String = NewApplication("5.5")
+        Dim report As String = NewApplication("5.6")
+        File.WriteAllText(Fun_App.E_PATH(decoded) & "/" & decoded & "decode.png", "stored image")
+        File.WriteAllText(Fun_App.E_PATH(report) & "/" & report & "Turnkey.docx", "stored report")
+        Using drv As New UiDriver
+            InStep(Of frmInvoce7)(drv, Function(f) f.Button8,
+                                  Sub(s)
+                                      s.TextBox1.Text = decoded
+                                      s.Button4.PerformClick()
+                                      s.lblFile.Text = ""
+                                      s.Button1.PerformClick()
+                                  End Sub)
+            InStep(Of frmInvoce8)(drv, Function(f) f.Button9,
+                                  Sub(s)
+                                      s.TextBox1.Text = report
+                                      s.Button4.PerformClick()
+                                      s.lblFile.Text = ""
+                                      s.Button1.PerformClick()
+                                  End Sub)
+            Launch(drv)
+            Assert.Equal("請先選取檔案!!" & vbLf & "請先選取檔案!!", drv.Said)
+        End Using
+        Assert.Equal("stored image", File.ReadAllText(Fun_App.E_PATH(decoded) & "/" & decoded & "decode.png"))
+        Assert.Equal("stored report", File.ReadAllText(Fun_App.E_PATH(report) & "/" & report & "Turnkey.docx"))
+        Assert.Equal("5.5|5.6", Row(decoded, "目前步驟") & "|" & Row(report, "目前步驟"))
     End Sub
 End Class
