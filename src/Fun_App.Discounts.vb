@@ -123,8 +123,7 @@ Partial Module Fun_App
         msgxx = ""
 
         i = 0
-        ' Returning 0 gives False for an empty table.
-        If tbd.Rows.Count = 0 Then Return 0
+        If tbd.Rows.Count = 0 Then Return False
         Try
 
             If P強制重算 Then

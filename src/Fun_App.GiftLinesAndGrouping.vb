@@ -24,7 +24,7 @@ Partial Module Fun_App
         RowNew("C04Name") = ComboC05.Text
         ' A zero price1 labels the line a gift and omits the add-on price. Otherwise it is an
         ' add-on and shows both prices.
-        RowNew("C18") = IIf(CDBL_X(tbx.Rows(xj)("price1")) = 0, "" & pub_贈品 & ":", pub_加購品 & ":") & tbx.Rows(xj)("C01name").ToString.Trim & "[" & pub_配對折扣 & ":" & tbx.Rows(xj)("compname").ToString.Trim & "]" & fw("原單價:") & FormatRound(tbx.Rows(xj)("oprice1"), False) & " " & IIf(CDBL_X(tbx.Rows(xj)("price1")) = 0, "", fw("加購價:") & FormatRound(tbx.Rows(xj)("price1"), False))
+        RowNew("C18") = IIf(CDBL_X(tbx.Rows(xj)("price1")) = 0, pub_贈品 & ":", pub_加購品 & ":") & tbx.Rows(xj)("C01name").ToString.Trim & "[" & pub_配對折扣 & ":" & tbx.Rows(xj)("compname").ToString.Trim & "]" & fw("原單價:") & FormatRound(tbx.Rows(xj)("oprice1"), False) & " " & IIf(CDBL_X(tbx.Rows(xj)("price1")) = 0, "", fw("加購價:") & FormatRound(tbx.Rows(xj)("price1"), False))
         RowNew("C19") = ""
         RowNew("C20") = ctime4(0)
         RowNew("C21") = tbx.Rows(xj)("oprice1")
@@ -59,7 +59,7 @@ Partial Module Fun_App
         RowNew("kindid") = tbx.Rows(xj)("kindid")
         RowNew("staffp") = tbx.Rows(xj)("staffp")
         ' Same label rule as the gift line built for mydt2.
-        RowNew("C11") = IIf(CDBL_X(tbx.Rows(xj)("price1")) = 0, "" & pub_贈品 & ":", pub_加購品 & ":") & tbx.Rows(xj)("C01name").ToString.Trim & "[" & pub_配對折扣 & ":" & tbx.Rows(xj)("compname").ToString.Trim & "]" & fw("原單價:") & FormatRound(tbx.Rows(xj)("oprice1"), False) & " " & IIf(CDBL_X(tbx.Rows(xj)("price1")) = 0, "", fw("加購價:") & FormatRound(tbx.Rows(xj)("price1"), False))
+        RowNew("C11") = IIf(CDBL_X(tbx.Rows(xj)("price1")) = 0, pub_贈品 & ":", pub_加購品 & ":") & tbx.Rows(xj)("C01name").ToString.Trim & "[" & pub_配對折扣 & ":" & tbx.Rows(xj)("compname").ToString.Trim & "]" & fw("原單價:") & FormatRound(tbx.Rows(xj)("oprice1"), False) & " " & IIf(CDBL_X(tbx.Rows(xj)("price1")) = 0, "", fw("加購價:") & FormatRound(tbx.Rows(xj)("price1"), False))
         RowNew("C12") = ""
         RowNew("C13") = ctime4(0)
         RowNew("C14") = 0

@@ -159,7 +159,7 @@ Partial Module Fun_App
                 End If
         End Select
 
-        If bdate.Trim <> "" Or edate.Trim <> "" Or CINT_X(CStr(count1)) <> 0 Then
+        If bdate.Trim <> "" Or edate.Trim <> "" Or CINT_X(count1) <> 0 Then
             If bolbase = True Then
                 formx.Text = fw(formx.Text & fw(" 【最初異動: ") & bdate & fw(" 最後異動: ") & edate & "】")
             Else
@@ -168,7 +168,7 @@ Partial Module Fun_App
         End If
         ' This is checked separately, so a zero count with a non-empty date adds this tag after
         ' the range text.
-        If CINT_X(CStr(count1)) = 0 Then
+        If CINT_X(count1) = 0 Then
             formx.Text = fw(formx.Text & fw(" 【目前0筆資料】"))
         End If
         Return True

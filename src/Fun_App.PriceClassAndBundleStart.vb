@@ -127,9 +127,9 @@ Partial Module Fun_App
                     ' Category "A" rows describe a percentage discount; every other category
                     ' describes a fixed special price.
                     If tboff.Rows(i).Item("類別").ToString = "A" Then
-                        tboff.Rows(i).Item("ps1") = tboff.Rows(i).Item("名稱").ToString & " " & tboff.Rows(i).Item("ps1").ToString & "[" & pub_價別 & "" & tboff.Rows(i).Item("價格別").ToString & fw("] 原單價: ") & FormatRound(tboff.Rows(i).Item("原價").ToString, False) & fw(" 折扣: ") & FormatRound(tboff.Rows(i).Item("數據").ToString, False) & "%"
+                        tboff.Rows(i).Item("ps1") = tboff.Rows(i).Item("名稱").ToString & " " & tboff.Rows(i).Item("ps1").ToString & "[" & pub_價別 & tboff.Rows(i).Item("價格別").ToString & fw("] 原單價: ") & FormatRound(tboff.Rows(i).Item("原價").ToString, False) & fw(" 折扣: ") & FormatRound(tboff.Rows(i).Item("數據").ToString, False) & "%"
                     Else
-                        tboff.Rows(i).Item("ps1") = tboff.Rows(i).Item("名稱").ToString & " " & tboff.Rows(i).Item("ps1").ToString & "[" & pub_價別 & "" & tboff.Rows(i).Item("價格別").ToString & fw("] 原單價: ") & FormatRound(tboff.Rows(i).Item("原價").ToString, False) & fw(" 優惠價: ") & FormatRound(tboff.Rows(i).Item("數據").ToString, False) & ""
+                        tboff.Rows(i).Item("ps1") = tboff.Rows(i).Item("名稱").ToString & " " & tboff.Rows(i).Item("ps1").ToString & "[" & pub_價別 & tboff.Rows(i).Item("價格別").ToString & fw("] 原單價: ") & FormatRound(tboff.Rows(i).Item("原價").ToString, False) & fw(" 優惠價: ") & FormatRound(tboff.Rows(i).Item("數據").ToString, False)
                     End If
                 Next
                 Return True
@@ -288,7 +288,7 @@ Partial Module Fun_App
             '2015/8 開始-凡是超過15個商品或服務，系統不執行自動計算【搭配銷售】，使用者可以使用藍色按鈕【搭配銷售】人工去套用搭配銷售優惠。
             If comp_set00(mydt2, mydt3) = True Then
             Else
-                msgx = fw("商品或服務數量超過15") & strNewLine2 & fw("無法自動計算") & pub_配對折扣 & "" & strNewLine2 & fw("請使用上方功能列【") & pub_配對折扣 & fw("】按鈕，手動代入") & pub_配對折扣 & "。"
+                msgx = fw("商品或服務數量超過15") & strNewLine2 & fw("無法自動計算") & pub_配對折扣 & strNewLine2 & fw("請使用上方功能列【") & pub_配對折扣 & fw("】按鈕，手動代入") & pub_配對折扣 & "。"
                 re_msg = True
                 Return False
             End If
@@ -450,7 +450,7 @@ Partial Module Fun_App
             End If
             ' The temporary table is dropped before the commit so it does not outlive the
             ' transaction.
-            Sqlstr = " Drop Table " & MLogin.Ft_TableTemp("t1") & ""
+            Sqlstr = " Drop Table " & MLogin.Ft_TableTemp("t1")
             Fun_Days.Exec_Sql(DB, Sqlstr, 0, True, "")
 
             DB.objCmd.Transaction.Commit()

@@ -173,10 +173,10 @@ Partial Module Fun_App
             If IsNumeric(INSER.Trim) Then
                 Return CDec(INSER.Trim)
             Else
-                Return CDec(0)
+                Return 0
             End If
         Catch ex As Exception
-            Return CDec(0)
+            Return 0
         End Try
     End Function
     ''' <summary>
@@ -188,10 +188,10 @@ Partial Module Fun_App
             If IsNumeric(INSER.Trim) Then
                 Return CDbl(INSER.Trim)
             Else
-                Return CDbl(0)
+                Return 0
             End If
         Catch ex As Exception
-            Return CDbl(0)
+            Return 0
         End Try
     End Function
     Public Function IsNumeric_X(INSER) As Boolean

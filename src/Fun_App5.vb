@@ -4,24 +4,21 @@ Module Fun_App5
     Public Function fun_chackItemNotGRItem(ByRef DB As DALNOZASlogic.ClassDB, ByVal ByValue As String) As String
         Dim strSQL As String
         Dim aryValue As String
-        Dim ErrValue As String
         Try
             '檢查是否包商品組
             If ByValue.Trim <> "" Then
                 strSQL = " Select TOP 1 A01+' '+C01 from TBA011 where C51<>'' "
                 strSQL += " and A01 in (" + ByValue + ")"
                 aryValue = Fun_GetData(DB, strSQL).Trim
-                If aryValue.Trim <> "" Then
+                If aryValue <> "" Then
                     Err.Description = "商品不可有組合商品,無法處理更新。" & vbCrLf & vbCrLf & aryValue
                     Err.Raise(1)
                 End If
             End If
         Catch ex As Exception
-            ErrValue = Err.Description
-            Return ErrValue
+            Return Err.Description
         End Try
-        ErrValue = ""
-        Return ErrValue
+        Return ""
     End Function
     '*********************************************************
     '未完全轉入動態新增10,11 單頭商品組的單頭單身資料
@@ -122,7 +119,7 @@ Module Fun_App5
                         End If
                         DataSets2.Clear()
 
-                        If CDbl(aryCode) = CDbl(aryAmt / intTick2) Then '如果商品組金額=6500 直接轉入,每項商品數量不轉換
+                        If CDbl(aryCode) = aryAmt / intTick2 Then '如果商品組金額=6500 直接轉入,每項商品數量不轉換
                             strSQL = " Select b.A01 as Code,b.C01 as DillCode,"
                             strSQL += " b.C02 as Qty,b.C03 as QAmt ,b.C04 as Amt "
                             strSQL += " from TBA011 a "

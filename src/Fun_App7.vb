@@ -41,8 +41,8 @@ Module Fun_App7
                 strSql = strSql & String.Format("{0},", SqlInsert("0", True))
                 strSql = strSql & String.Format("{0},", SqlInsert(byC19))
                 ' The same dayHms fills C20 and C21, and the login ID fills C22 and C23.
-                strSql = strSql & String.Format("{0},", SqlInsert(CStr(dayHms)))
-                strSql = strSql & String.Format("{0},", SqlInsert(CStr(dayHms)))
+                strSql = strSql & String.Format("{0},", SqlInsert(dayHms))
+                strSql = strSql & String.Format("{0},", SqlInsert(dayHms))
                 strSql = strSql & String.Format("{0},", SqlInsert(PubLoginID))
                 strSql = strSql & String.Format("{0})", SqlInsert(PubLoginID))
 
@@ -119,7 +119,6 @@ Module Fun_App7
     Public Function fun_DelTBB012(ByRef DB As DALNOZASlogic.ClassDB, ByVal by類型 As String, ByVal by單號 As String, ByVal by店號 As String, ByRef ErrMsg As String) As Boolean
         Dim lobjClass As New DALNOZASlogic.Bislogic
         If lobjClass.fun_tbb012DEL(DB, by類型, by單號, by店號, ErrMsg) = False Then
-            ErrMsg = ErrMsg
             Return False
         End If
         Return True

@@ -7,11 +7,7 @@ Module Fun_App9
         ' 1=優先出貨 
         ' 9=正常
         ' X=暫不出貨 
-        Dim strReturn As String = ""
-
-        strReturn = MLogin.Ft_IIF(strTable別名 & "C52='9'", "'9'", MLogin.Ft_IIF(strTable別名 & "C52='1'", "'1'", "'X'"))
-
-        Return strReturn
+        Return MLogin.Ft_IIF(strTable別名 & "C52='9'", "'9'", MLogin.Ft_IIF(strTable別名 & "C52='1'", "'1'", "'X'"))
 
     End Function
     Public Function fun_出貨順序公版(ByVal objCombo As ComboBox, Optional ByVal leSpace As Boolean = False) As Boolean

@@ -71,10 +71,10 @@ Module Fun_Excel
         If nHeight > 0 Then oObj.Range(cCell).RowHeight = nHeight
         If cBorder > "" Then
             '上,下,左,右
-            If Mid(cBorder, 1, 1) = "1" Then oObj.Range(cCell).Borders(XlBordersIndex.xlEdgeTop).Weight = 2
-            If Mid(cBorder, 2, 1) = "1" Then oObj.Range(cCell).Borders(XlBordersIndex.xlEdgeBottom).Weight = 2
-            If Mid(cBorder, 3, 1) = "1" Then oObj.Range(cCell).Borders(XlBordersIndex.xlEdgeLeft).Weight = 2
-            If Mid(cBorder, 4, 1) = "1" Then oObj.Range(cCell).Borders(XlBordersIndex.xlEdgeRight).Weight = 2
+            If Mid(cBorder, 1, 1) = "1" Then oObj.Range(cCell).Borders(XlBordersIndex.xlEdgeTop).Weight = xlThin
+            If Mid(cBorder, 2, 1) = "1" Then oObj.Range(cCell).Borders(XlBordersIndex.xlEdgeBottom).Weight = xlThin
+            If Mid(cBorder, 3, 1) = "1" Then oObj.Range(cCell).Borders(XlBordersIndex.xlEdgeLeft).Weight = xlThin
+            If Mid(cBorder, 4, 1) = "1" Then oObj.Range(cCell).Borders(XlBordersIndex.xlEdgeRight).Weight = xlThin
         End If
         If WrapText Then oObj.Range(cCell).WrapText = WrapText
 
@@ -157,23 +157,21 @@ Module Fun_Excel
 
 #Region "Function TxtLen(ByVal cnStr As String) As Integer"
     Function TxtLen(ByVal cnStr As String) As Integer
-        Dim nLen As Integer, nMin As Integer, nNol As Integer = -1
+        Dim nLen As Integer, nMin As Integer
 
-        If IsDBNull(nNol) = False Then
-            nLen = 0
-            For nMin = 1 To Len(cnStr)
+        nLen = 0
+        For nMin = 1 To Len(cnStr)
 
-                ' Asc reports a character of a double-byte code page such as Big5 as a negative
-                ' code, so it counts as two columns. On such a code page, "ab" plus one Chinese
-                ' character measures 4, and empty text measures 0.
-                If Asc(Mid(cnStr, nMin, 1)) > 0 Then
-                    nLen = nLen + 1
-                Else
-                    nLen = nLen + 2
-                End If
-            Next
-            TxtLen = nLen
-        End If
+            ' Asc reports a character of a double-byte code page such as Big5 as a negative
+            ' code, so it counts as two columns. On such a code page, "ab" plus one Chinese
+            ' character measures 4, and empty text measures 0.
+            If Asc(Mid(cnStr, nMin, 1)) > 0 Then
+                nLen = nLen + 1
+            Else
+                nLen = nLen + 2
+            End If
+        Next
+        TxtLen = nLen
     End Function
 #End Region
 

@@ -39,8 +39,8 @@ Module Fun_frmAuto
             Else
                 ' If the form grows from 800 to 1000, a control at Left 100 with Width 200 moves
                 ' to 125 and becomes 250 wide.
-                c.Left = Convert.ToInt32((CDbl(c.Left) / PrevResizeX) * tmpForm.Width)
-                c.Width = Convert.ToInt32((CDbl(c.Width) / PrevResizeX) * tmpForm.Width)
+                c.Left = Convert.ToInt32((c.Left / PrevResizeX) * tmpForm.Width)
+                c.Width = Convert.ToInt32((c.Width / PrevResizeX) * tmpForm.Width)
 
                 ' Nested controls are scaled by the form's ratio, not by their container's.
                 If (c.HasChildren) Then
@@ -112,13 +112,13 @@ Module Fun_frmAuto
             ElseIf TypeOf c Is StatusStrip Then
                 Continue For
             Else
-                c.Left = Convert.ToInt32((CDbl(c.Left) / PrevResizeX) * tmpForm.Width)
-                c.Width = Convert.ToInt32((CDbl(c.Width) / PrevResizeX) * tmpForm.Width)
+                c.Left = Convert.ToInt32((c.Left / PrevResizeX) * tmpForm.Width)
+                c.Width = Convert.ToInt32((c.Width / PrevResizeX) * tmpForm.Width)
                 ' If PrevResizeY is 0 while PrevResizeX is not, the height ratio is not finite and
                 ' Convert.ToInt32 throws. On Error Resume Next then leaves Top and Height as they
                 ' were.
-                c.Top = Convert.ToInt32((CDbl(c.Top) / PrevResizeY) * tmpForm.Height)
-                c.Height = Convert.ToInt32((CDbl(c.Height) / PrevResizeY) * tmpForm.Height)
+                c.Top = Convert.ToInt32((c.Top / PrevResizeY) * tmpForm.Height)
+                c.Height = Convert.ToInt32((c.Height / PrevResizeY) * tmpForm.Height)
 
                 If (c.HasChildren) Then
                     SubAutoControls(c, _

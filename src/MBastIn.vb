@@ -37,14 +37,14 @@ Module MBastIn
                 tfile.Attributes = IO.FileAttributes.Normal
 
                 Dim tbyte() As Byte = My.Computer.FileSystem.ReadAllBytes(byNameDiff)
-                tDiffA = Convert.ToBase64String(tbyte.ToArray)
+                tDiffA = Convert.ToBase64String(tbyte)
             End If
             If My.Computer.FileSystem.FileExists(byNameNew) Then
                 Dim tfile As New IO.FileInfo(byNameNew)
                 tfile.Attributes = IO.FileAttributes.Normal
 
                 Dim tbyte() As Byte = My.Computer.FileSystem.ReadAllBytes(byNameNew)
-                tNewA = Convert.ToBase64String(tbyte.ToArray)
+                tNewA = Convert.ToBase64String(tbyte)
             End If
 
             ' A missing file counts as "", so two missing files compare as equal.

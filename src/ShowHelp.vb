@@ -321,13 +321,13 @@ Module ShowHelp
             ' row_value for the chosen cIn. For example, "COL3" with cIn "3" (bound 2) raises an
             ' out-of-range error.
             Select Case cOut
-                Case "COL1".ToUpper
+                Case "COL1"
                     res_value = row_value(1)
-                Case "COL2".ToUpper
+                Case "COL2"
                     ' Columns are joined with "|_|", so codes A01 and X with name N give
                     ' "A01|_|X|_|N".
                     res_value = row_value(1) + "|_|" + row_value(2)
-                Case "COL3".ToUpper
+                Case "COL3"
                     res_value = row_value(1) + "|_|" + row_value(2) + "|_|" + row_value(3)
                 Case "COL4"
                     res_value = row_value(1) + "|_|" + row_value(2) + "|_|" + row_value(3) + "|_|" + row_value(4)

@@ -61,7 +61,7 @@ Public Class frmInvoce2
             .RowHeadersWidth = 25
             ' With the grid 620 wide, (620 - 50) / 5 gives 114, so the columns are 114, 171, 114,
             ' 114, 114 and 285, 912 in all, wider than the grid itself.
-            Dim myColWidth As Integer = CInt(DataGridView1.Width - 50) / 5
+            Dim myColWidth As Integer = (DataGridView1.Width - 50) / 5
             .Columns(0).Width = myColWidth
             .Columns(1).Width = myColWidth * 1.5
             .Columns(2).Width = myColWidth

@@ -130,9 +130,7 @@ Public Class frmInvoce32
     End Sub
 
     Private Sub LinkLabel5_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Dim fname1 As String
-        fname1 = pubhttpMain & "EZfaq.aspx?Vid=E&cid=E3"
-        GetWeb(fname1, False)
+        GetWeb(pubhttpMain & "EZfaq.aspx?Vid=E&cid=E3", False)
     End Sub
 
 
@@ -171,9 +169,7 @@ Public Class frmInvoce32
 
 
     Private Sub LinkOterPay_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Dim fname1 As String
-        fname1 = "Https://wwwtest.einvoice.nat.gov.tw/index"
-        GetWeb(fname1, False)
+        GetWeb("Https://wwwtest.einvoice.nat.gov.tw/index", False)
     End Sub
 
     Private Sub DataGridView1_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
@@ -192,27 +188,19 @@ Public Class frmInvoce32
     End Sub
 
     Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Dim fname1 As String
-        fname1 = "Https://wwwtest.einvoice.nat.gov.tw/index"
-        GetWeb(fname1, False)
+        GetWeb("Https://wwwtest.einvoice.nat.gov.tw/index", False)
     End Sub
 
     Private Sub LinkLabel5_LinkClicked_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Dim fname1 As String
-        fname1 = "Https://www.einvoice.nat.gov.tw/index"
-        GetWeb(fname1, False)
+        GetWeb("Https://www.einvoice.nat.gov.tw/index", False)
     End Sub
 
     Private Sub LinkLabel7_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Dim fname1 As String
-        fname1 = "Https://wwwtest.einvoice.nat.gov.tw/index"
-        GetWeb(fname1, False)
+        GetWeb("Https://wwwtest.einvoice.nat.gov.tw/index", False)
     End Sub
 
     Private Sub LinkLabel8_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Dim fname1 As String
-        fname1 = "Https://www.einvoice.nat.gov.tw/index"
-        GetWeb(fname1, False)
+        GetWeb("Https://www.einvoice.nat.gov.tw/index", False)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -293,14 +281,14 @@ Public Class frmInvoce32
             arrayP = Split(s, vbCrLf)
             For j As Integer = 0 To UBound(arrayP)
                 ' Each line is lowercased before matching, so the returned msgid is lowercase too.
-                arrayP(j) = arrayP(j).ToString.ToLower()
+                arrayP(j) = arrayP(j).ToLower()
                 If arrayP(j).IndexOf("msgid=") >= 0 Then
                     ' Only the text between the first and second '=' is kept.
-                    ArrayP2 = Split(arrayP(j).ToString, "=")
+                    ArrayP2 = Split(arrayP(j), "=")
                     BRmsgid = ArrayP2(1)
                 End If
                 If arrayP(j).IndexOf("statuscode=") >= 0 Then
-                    ArrayP2 = Split(arrayP(j).ToString, "=")
+                    ArrayP2 = Split(arrayP(j), "=")
                     BRstatuscode = ArrayP2(1)
                 End If
             Next
@@ -373,14 +361,10 @@ Public Class frmInvoce32
     End Sub
 
     Private Sub LinkOterPay_LinkClicked_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkOterPay.LinkClicked
-        Dim fname1 As String
-        fname1 = "https://moeaca.nat.gov.tw/PEXE_MOEACA/ChkCertByOID.CEXE"
-        GetWeb(fname1, False)
+        GetWeb("https://moeaca.nat.gov.tw/PEXE_MOEACA/ChkCertByOID.CEXE", False)
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Dim fname1 As String
-        fname1 = "https://moeacaweb.nat.gov.tw/MOEAEE/MOEAPKCS10ApplyTest/active_3.html"
-        GetWeb(fname1, False)
+        GetWeb("https://moeacaweb.nat.gov.tw/MOEAEE/MOEAPKCS10ApplyTest/active_3.html", False)
     End Sub
 End Class

@@ -190,12 +190,10 @@ Public Class frmInvoce5
     End Sub
 
     Private Sub btnC1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnC1.Click
-        Dim strFilter As String = ""
-        strFilter = "csv Files(*.csv)|*.csv"
         ' The designer's default file name is cleared so the dialog opens with an empty name box.
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.InitialDirectory = Application.StartupPath
-        OpenFileDialog1.Filter = strFilter
+        OpenFileDialog1.Filter = "csv Files(*.csv)|*.csv"
         OpenFileDialog1.FilterIndex = 1
         OpenFileDialog1.RestoreDirectory = True
 

@@ -210,14 +210,10 @@ Public Class frmInvoce7
         GetWeb("Https://www.einvoice.nat.gov.tw/index", False)
     End Sub
     Private Sub btnC1_Click(sender As Object, e As EventArgs) Handles btnC1.Click
-        Dim Ext As String = ""
-
-        ' Only jpg and png are offered, matching the two decode files cleaned up on upload.
-        Ext = "Image Files(*.jpg *.png)|*.jpg;*.png"
-
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.InitialDirectory = Application.StartupPath
-        OpenFileDialog1.Filter = Ext
+        ' Only jpg and png are offered, matching the two decode files cleaned up on upload.
+        OpenFileDialog1.Filter = "Image Files(*.jpg *.png)|*.jpg;*.png"
         OpenFileDialog1.FilterIndex = 1
         OpenFileDialog1.RestoreDirectory = True
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then

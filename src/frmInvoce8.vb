@@ -175,12 +175,10 @@ Public Class frmInvoce8
 
     Private Sub LinkOterPay_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkOterPay.LinkClicked
         Dim FilePATH As String = ""
-        Dim txttype2 As String = ""
         If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         FilePATH = E_PATH(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString)
-        txttype2 = "explorer.exe"
         ' Opens Explorer with the tax ID's .csv file highlighted in the folder given by E_PATH.
-        Process.Start(txttype2, "/select, " & FilePATH & "\" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString & ".csv")
+        Process.Start("explorer.exe", "/select, " & FilePATH & "\" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString & ".csv")
 
 
     End Sub
@@ -217,11 +215,9 @@ Public Class frmInvoce8
     End Sub
 
     Private Sub btnC1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnC1.Click
-        Dim fs As String = ""
-        fs = "Word Files(*.docx)|*.docx"
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.InitialDirectory = Application.StartupPath
-        OpenFileDialog1.Filter = fs
+        OpenFileDialog1.Filter = "Word Files(*.docx)|*.docx"
         OpenFileDialog1.FilterIndex = 1
         OpenFileDialog1.RestoreDirectory = True
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -301,16 +297,16 @@ Public Class frmInvoce8
             ' lines overwrite earlier values.
             TmpLog = Split(html, vbCrLf)
             For i As Integer = 0 To UBound(TmpLog)
-                TmpLog(i) = TmpLog(i).ToString.ToLower
+                TmpLog(i) = TmpLog(i).ToLower
                 If TmpLog(i).IndexOf("msgid=") >= 0 Then
                     ' Keeps the text between the first and second '='. For example, "msgid=123"
                     ' gives "123".
-                    tempStr = Split(TmpLog(i).ToString, "=")
+                    tempStr = Split(TmpLog(i), "=")
                     BRmsgid = tempStr(1)
                 End If
 
                 If TmpLog(i).IndexOf("statuscode=") >= 0 Then
-                    tempStr = Split(TmpLog(i).ToString, "=")
+                    tempStr = Split(TmpLog(i), "=")
                     BRstatuscode = tempStr(1)
                 End If
             Next

@@ -211,7 +211,7 @@ Public Class frmInvoceC
                 Invoice迄 = Trim(X1.Cells(i, 1).Value)
                 ' Excel may read the type as the number 7, so it is padded to "07" before the
                 ' check.
-                InvoiceType = Trim(X1.Cells(i, 2).Value).ToString.PadLeft(2, "0"c)
+                InvoiceType = Trim(X1.Cells(i, 2).Value).PadLeft(2, "0"c)
 
                 ' A validation error raised here is not inside the inner Try, so it goes to the
                 ' outer Catch and stops the whole import. Rows already registered stay registered.
@@ -247,8 +247,8 @@ Public Class frmInvoceC
                 InvoiceTypeText = Trim(X1.Cells(i, 5).Value).ToUpper
                 ' Excel drops leading zeros from numeric cells, so the start and end numbers are
                 ' padded back to eight digits. For example, 1234 becomes "00001234".
-                TmpInvoiceNumber1 = Trim(X1.Cells(i, 6).Value).ToString.PadLeft(8, "0"c) '發票號碼
-                TmpInvoiceNumeric1 = Trim(X1.Cells(i, 7).Value).ToString.PadLeft(8, "0"c) '發票號碼
+                TmpInvoiceNumber1 = Trim(X1.Cells(i, 6).Value).PadLeft(8, "0"c) '發票號碼
+                TmpInvoiceNumeric1 = Trim(X1.Cells(i, 7).Value).PadLeft(8, "0"c) '發票號碼
 
                 If InvoiceTypeText.Trim = "" Then
                     Err.Description = "請使用!!剛剛取得下載的CSV檔案"

@@ -37,8 +37,8 @@ Module fun_Module1
         Dim cBuf As String = Space(512)
         nRet = GetPrivateProfileString(cSection, cKeyName, "", cBuf, nSize, cFile)
         ' A zero count returns "", so a missing key and an empty value look the same.
-        If Int(nRet.ToString) > 0 Then
-            Return Left(cBuf, Int(nRet.ToString))
+        If nRet > 0 Then
+            Return Left(cBuf, CInt(nRet))
         Else
             Return ""
         End If

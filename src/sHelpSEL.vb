@@ -48,7 +48,6 @@ Public Class sHelpSEL
         mycData2 = cData2
         mycData3 = cData3
         mycData4 = cData4
-        Dim tmp = ""
 
         Try
             Select Case UCase(cIn)
@@ -133,7 +132,7 @@ Public Class sHelpSEL
             End If
 
         Catch ex As Exception
-            Fun_Days.ShowMsg(Me, ex, Err, tmp, False)
+            Fun_Days.ShowMsg(Me, ex, Err, "", False)
         Finally
             ' The form and its table are disposed after one lookup, so each gHelp call needs a new
             ' sHelpSEL instance.
