@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Partial Module Fun_App
 
     Public Function offtable(loadtb1 As Boolean, loadtb2 As Boolean, ByRef TxtC04 As TextBox, ByRef mydt2 As DataTable, ByRef mydt3 As DataTable, ByRef DataGridView2 As DataGridView, ItemColImage As Integer, ByRef DataGridView1 As DataGridView, comprest As Boolean, ByRef ComboC05 As ComboBox, By倉庫代號 As String, bydec匯率 As Decimal) As Boolean
-        Dim sqlf1 As String
+        Dim compMsg As String
 
         ' Commits pending row edits first so the checks and prices below read current values.
         end_edit_mydt(mydt2, mydt3)
@@ -65,11 +65,11 @@ Partial Module Fun_App
             End If
         End If
 
-        sqlf1 = ""
+        compMsg = ""
 
         ' Totals are recalculated after every discount step; the result is ignored and the
         ' function still returns True.
-        If comp_start(mydt2, mydt3, AdoConn1, DataGridView1, DataGridView2, ComboC05, ItemColImage, sqlf1, By倉庫代號, comprest, True, False, bydec匯率) Then
+        If comp_start(mydt2, mydt3, AdoConn1, DataGridView1, DataGridView2, ComboC05, ItemColImage, compMsg, By倉庫代號, comprest, True, False, bydec匯率) Then
 
         End If
 

@@ -86,10 +86,10 @@ Partial Module Fun_App
         If PubItemImageShow Then
             ' Row 0 is the line just inserted at the top. The grid is assumed to show row 0 in the
             ' same position, since the image is set through grid row 0.
-            Dim G2Image As Object = Apppath & "\Image\Item" & mydt3.Rows(0)("C01")
+            Dim pic_path As Object = Apppath & "\Image\Item" & mydt3.Rows(0)("C01")
             ' The image file name is "Item" followed by the item code, with no extension.
-            If My.Computer.FileSystem.FileExists(G2Image) Then
-                Dim bytes As Byte() = My.Computer.FileSystem.ReadAllBytes(G2Image)
+            If My.Computer.FileSystem.FileExists(pic_path) Then
+                Dim bytes As Byte() = My.Computer.FileSystem.ReadAllBytes(pic_path)
                 ' All bytes are read first, so the file is not kept open. The stream stays
                 ' undisposed because Image.FromStream needs it for as long as the image is used.
                 Dim bms As New MemoryStream(bytes)
@@ -279,9 +279,9 @@ Partial Module Fun_App
         '還原照片
         For i As Integer = 0 To mydt3.Rows.Count - 1
             If PubItemImageShow Then
-                Dim G2Image As Object = Apppath & "\Image\Item" & mydt3.Rows(i)("C01")
-                If My.Computer.FileSystem.FileExists(G2Image) Then
-                    Dim bytes As Byte() = My.Computer.FileSystem.ReadAllBytes(G2Image)
+                Dim pic_path As Object = Apppath & "\Image\Item" & mydt3.Rows(i)("C01")
+                If My.Computer.FileSystem.FileExists(pic_path) Then
+                    Dim bytes As Byte() = My.Computer.FileSystem.ReadAllBytes(pic_path)
                     Dim bms As New MemoryStream(bytes)
                     DataGridView2.Rows(i).Cells(ItemColImage).Value = Image.FromStream(bms)
                 Else

@@ -6,7 +6,7 @@ Partial Module Fun_App
         dtGroup.Rows.Clear()
         ' The grouped table starts as a copy of mydt2 with its rows cleared, so it keeps the same
         ' columns and types and the rows below can be added by column name.
-        Dim qqq = From ttb In mydt2.Rows.Cast(Of DataRow)() _
+        Dim groupRows = From ttb In mydt2.Rows.Cast(Of DataRow)() _
         Group By key = ttb("G1D").ToString.Trim, _
             Col1 = ttb("C01").ToString.Trim, _
             Col1Name = ttb("C01Name").ToString.Trim, _
@@ -38,7 +38,7 @@ Partial Module Fun_App
         Order By C03
 
         ' The rows are of an anonymous type and are read through late binding on Object.
-        For Each r As Object In qqq
+        For Each r As Object In groupRows
             dr = dtGroup.NewRow()
             dr("G1D") = r.G1D
             dr("C01") = r.C01
@@ -234,13 +234,13 @@ Partial Module Fun_App
             End If
         End If
     End Sub
-    Sub Kill_process(ByVal process_id As String)
+    Sub Kill_process(ByVal process_name As String)
         Dim counter As Integer
         Dim myProcess() As Process
-        ' process_id is matched as a process name. A process that has already exited or cannot be
-        ' killed is passed over, and the rest are still killed.
-        If Process.GetProcessesByName(process_id).Length > 0 Then
-            myProcess = Process.GetProcessesByName(process_id)
+        ' A process that has already exited or cannot be killed is passed over, and the rest are
+        ' still killed.
+        If Process.GetProcessesByName(process_name).Length > 0 Then
+            myProcess = Process.GetProcessesByName(process_name)
             For counter = 0 To myProcess.Length - 1
                 Try
                     myProcess(counter).Kill()

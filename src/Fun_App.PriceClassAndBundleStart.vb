@@ -324,9 +324,9 @@ Partial Module Fun_App
                 Err.Raise(1)
             End If
 
-            Dim mydt999 As New DataTable
-            mydt999.Columns.Add("prono1", GetType(String))
-            mydt999.Columns.Add("times1", GetType(String))
+            Dim tbadd As New DataTable
+            tbadd.Columns.Add("prono1", GetType(String))
+            tbadd.Columns.Add("times1", GetType(String))
             ' This runs before comp_set3 so lines ruled out of bundling are settled before offers
             ' are matched.
             If comp_add_set1(mydt2, mydt3, msgx) = True Then '先前判別的套用流程內,選擇商品不可搭配銷售的部分
@@ -334,7 +334,7 @@ Partial Module Fun_App
                 Err.Description = msgx
                 Err.Raise(1)
             End If
-            If comp_set3(mydt2, mydt3, comptb, mydt999, msgx, ComboC05, DataGridView1, DataGridView2, ItemColImage, By倉庫代號, bydec匯率) = True Then '回傳mydt2、mydt3狀態值 Comp前置判斷C10未值的筆數為組合傳回true筆數  組合根據B01分組
+            If comp_set3(mydt2, mydt3, comptb, tbadd, msgx, ComboC05, DataGridView1, DataGridView2, ItemColImage, By倉庫代號, bydec匯率) = True Then '回傳mydt2、mydt3狀態值 Comp前置判斷C10未值的筆數為組合傳回true筆數  組合根據B01分組
             Else
                 Err.Description = msgx
                 Err.Raise(1)
@@ -350,8 +350,8 @@ Partial Module Fun_App
                 Err.Description = msgx
                 Err.Raise(1)
             End If
-            mydt999.Rows.Clear()
-            mydt999.Dispose()
+            tbadd.Rows.Clear()
+            tbadd.Dispose()
         Catch ex As Exception
             msgx = Err.Description
             Return False
@@ -381,7 +381,7 @@ Partial Module Fun_App
         Try
             If mydt2.Rows.Count <> 0 Then
                 For i = 0 To mydt2.Rows.Count - 1
-                    ' Only item lines with empty C19, C18 and C15 can start a bundle offer.
+                    ' Only service lines with empty C19, C18 and C15 can start a bundle offer.
                     If mydt2.Rows(i).Item("C19").ToString.Trim = "" And mydt2.Rows(i).Item("C18").ToString.Trim = "" And mydt2.Rows(i).Item("C15").ToString.Trim = "" Then
                         dimid1 = dimid1 & "'" & Replace(mydt2.Rows(i).Item("C01").ToString, "'", "''") & "',"
                     End If
@@ -398,7 +398,7 @@ Partial Module Fun_App
 
             If mydt3.Rows.Count <> 0 Then
                 For i = 0 To mydt3.Rows.Count - 1
-                    ' Service lines qualify only when C17, C12, C11 and C10 are all empty.
+                    ' Item lines qualify only when C17, C12, C11 and C10 are all empty.
                     If mydt3.Rows(i).Item("C17").ToString.Trim = "" And mydt3.Rows(i).Item("C12").ToString.Trim = "" And mydt3.Rows(i).Item("C11").ToString.Trim = "" And mydt3.Rows(i).Item("C10").ToString.Trim = "" Then
                         dimid2 = dimid2 & "'" & Replace(mydt3.Rows(i).Item("C01").ToString, "'", "''") & "',"
                     End If

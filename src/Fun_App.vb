@@ -117,35 +117,35 @@ Partial Module Fun_App
         copy_dir = True
     End Function
     Public Function GetWeb(ByVal url As String, Optional ByVal IE1 As Boolean = False) As Boolean
-        Dim PDFprog As String = ""
-        Dim PDFprog2 As String = ""
+        Dim firstBrowser As String = ""
+        Dim secondBrowser As String = ""
         If IE1 Then
-            PDFprog = "Iexplore.exe"
-            PDFprog2 = "chrome.exe"
+            firstBrowser = "Iexplore.exe"
+            secondBrowser = "chrome.exe"
         Else
-            PDFprog = "chrome.exe"
-            PDFprog2 = "Iexplore.exe"
+            firstBrowser = "chrome.exe"
+            secondBrowser = "Iexplore.exe"
         End If
 
-        Dim fie_sta As Boolean = False
+        Dim firstStarted As Boolean = False
         Try
-            Process.Start(PDFprog, url)
-            fie_sta = True
+            Process.Start(firstBrowser, url)
+            firstStarted = True
             Return True
         Catch ex As Exception
-            fie_sta = False
+            firstStarted = False
         End Try
         ' Falls back to the other browser and returns False only when neither can be started.
-        If fie_sta = False Then
+        If firstStarted = False Then
             Try
-                Process.Start(PDFprog2, url)
+                Process.Start(secondBrowser, url)
                 Return True
             Catch ex As Exception
-                fie_sta = True
+                firstStarted = True
                 Return False
             End Try
         Else
-            Return fie_sta
+            Return firstStarted
         End If
 
     End Function

@@ -65,7 +65,7 @@ Module MBastIn
         Dim SQLStr As String
         Dim pubSql As String = ""
 
-        Dim MyStartumage As String = "C04"
+        Dim strImageCol As String = "C04"
         Dim tTableName As String = "ImageTableCache"
 
 
@@ -98,9 +98,9 @@ Module MBastIn
             AdoConn1.objCmd.CommandText = SQLStr
             AdoConn1.objCmd.ExecuteNonQuery()
 
-            Dim SQLUp As String = "DECLARE @ptrval varbinary(16) SELECT @ptrval = TEXTPTR(" & MyStartumage & ") FROM " &
+            Dim SQLUp As String = "DECLARE @ptrval varbinary(16) SELECT @ptrval = TEXTPTR(" & strImageCol & ") FROM " &
                                 tTableName & " WHERE " & pubSql &
-                                " UPDATETEXT " & tTableName & "." & MyStartumage & " @ptrval {0} 0 {1}"
+                                " UPDATETEXT " & tTableName & "." & strImageCol & " @ptrval {0} 0 {1}"
 
 
             ' VB array bounds are inclusive, so each read takes up to 65537 bytes. A 150,000-byte
@@ -167,7 +167,7 @@ Module MBastIn
         fun_fileDown = False
         Dim pubSql As String
 
-        Dim MyStartumage As String = "C04"
+        Dim strImageCol As String = "C04"
         Dim tTableName As String = "ImageTable"
 
         Dim SQLText As String
@@ -188,7 +188,7 @@ Module MBastIn
             pubSql = " A01={0} and A02={1}"
             pubSql = String.Format(pubSql, SqlInsert(byType, False), SqlInsert(byfileName, False))
 
-            SQLText = "SELECT DATALENGTH(" & MyStartumage & ") FROM " & tTableName & " WHERE " & pubSql
+            SQLText = "SELECT DATALENGTH(" & strImageCol & ") FROM " & tTableName & " WHERE " & pubSql
             AdoConn1.objCmd.CommandText = SQLText
             Dim oBytes = AdoConn1.objCmd.ExecuteScalar
 
@@ -197,8 +197,8 @@ Module MBastIn
             If Not (oBytes Is Nothing OrElse IsDBNull(oBytes)) Then
                 Dim TotalBytes = CInt(oBytes)
 
-                SQLUp = "DECLARE @ptrval varbinary(16) SELECT @ptrval = TEXTPTR(" & MyStartumage & ") FROM " & tTableName & " WHERE " & pubSql _
-                & " READTEXT " & tTableName & "." & MyStartumage & " @ptrval {0} {1}"
+                SQLUp = "DECLARE @ptrval varbinary(16) SELECT @ptrval = TEXTPTR(" & strImageCol & ") FROM " & tTableName & " WHERE " & pubSql _
+                & " READTEXT " & tTableName & "." & strImageCol & " @ptrval {0} {1}"
 
                 Dim currentLocation As Integer = 0
                 ' The download goes to the "Down" copy, and the real file is overwritten only

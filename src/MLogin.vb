@@ -86,34 +86,34 @@ Module MLogin
     ''' </summary>
     Function Ft_DateAdd(ByVal DatePart As Integer, ByVal addcount As String, ByVal byValue As String) As String
         Dim cBuffer As String = ""
-        Dim totday As String = ""
+        Dim cUnit As String = ""
         Select Case PubDBType
             Case "ACCESS"
                 Select Case DatePart
                     Case 1 '年
-                        totday = "yyyy"
+                        cUnit = "yyyy"
                     Case 2 '月
-                        totday = "m"
+                        cUnit = "m"
                     Case Else '日
-                        totday = "d"
+                        cUnit = "d"
                 End Select
             Case Else
                 Select Case DatePart
                     Case 1 '年
-                        totday = "year"
+                        cUnit = "year"
                     Case 2 '月
-                        totday = "month"
+                        cUnit = "month"
                     Case Else '日
-                        totday = "day"
+                        cUnit = "day"
                 End Select
         End Select
         Select Case PubDBType
             Case "ACCESS"
                 cBuffer = " DateAdd('{0}', {1}, CDate({2}))"
-                cBuffer = String.Format(cBuffer, totday, addcount, byValue)
+                cBuffer = String.Format(cBuffer, cUnit, addcount, byValue)
             Case Else
                 cBuffer = " DateAdd({0}, {1}, Convert(DateTime,{2}))"
-                cBuffer = String.Format(cBuffer, totday, addcount, byValue)
+                cBuffer = String.Format(cBuffer, cUnit, addcount, byValue)
         End Select
         Return cBuffer
     End Function
@@ -123,34 +123,34 @@ Module MLogin
     ''' </summary>
     Function Ft_datediff(ByVal DatePart As Integer, ByVal addcount As String, ByVal byValue As String) As String
         Dim cBuffer As String = ""
-        Dim totday As String = ""
+        Dim cUnit As String = ""
         Select Case PubDBType
             Case "ACCESS"
                 Select Case DatePart
                     Case 1 '年
-                        totday = "yyyy"
+                        cUnit = "yyyy"
                     Case 2 '月
-                        totday = "m"
+                        cUnit = "m"
                     Case Else '日
-                        totday = "d"
+                        cUnit = "d"
                 End Select
             Case Else
                 Select Case DatePart
                     Case 1 '年
-                        totday = "year"
+                        cUnit = "year"
                     Case 2 '月
-                        totday = "month"
+                        cUnit = "month"
                     Case Else '日
-                        totday = "day"
+                        cUnit = "day"
                 End Select
         End Select
         Select Case PubDBType
             Case "ACCESS"
                 cBuffer = " datediff('{0}',{1},{2})"
-                cBuffer = String.Format(cBuffer, totday, addcount, byValue)
+                cBuffer = String.Format(cBuffer, cUnit, addcount, byValue)
             Case Else
                 cBuffer = " datediff({0},{1},{2})"
-                cBuffer = String.Format(cBuffer, totday, addcount, byValue)
+                cBuffer = String.Format(cBuffer, cUnit, addcount, byValue)
         End Select
         Return cBuffer
     End Function

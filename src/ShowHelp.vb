@@ -4,8 +4,7 @@ Module ShowHelp
     '取日曆
     Public Function SelectDate(Optional ByVal cYmd As String = "", Optional ByVal strUser As String = "") As String
 
-        ' cDate is bracketed because CDate is a Visual Basic keyword.
-        Dim c_T As String, [cDate] As String
+        Dim c_T As String, cStartDate As String
         Dim fm As UseDate
         c_T = cYmd
         ' Only a string of exactly ten characters is tried as a date. An empty or other-length
@@ -15,15 +14,15 @@ Module ShowHelp
                 ' Only the calendar's starting date is normalised to yyyy/MM/dd. c_T still holds
                 ' the caller's text exactly as given.
                 cYmd = Fun_Days.FormatDay(CDate(cYmd), "yyyy/MM/dd")
-                [cDate] = cYmd
+                cStartDate = cYmd
             Else
-                [cDate] = Fun_Days.FormatDay(CDate(Fun_Days.Cdays), "yyyy/MM/dd")
+                cStartDate = Fun_Days.FormatDay(CDate(Fun_Days.Cdays), "yyyy/MM/dd")
             End If
         Else
-            [cDate] = Fun_Days.FormatDay(CDate(Fun_Days.Cdays), "yyyy/MM/dd")
+            cStartDate = Fun_Days.FormatDay(CDate(Fun_Days.Cdays), "yyyy/MM/dd")
         End If
         fm = New UseDate
-        fm.SelectFormDate([cDate], c_T, strUser)
+        fm.SelectFormDate(cStartDate, c_T, strUser)
         Return c_T
     End Function
 

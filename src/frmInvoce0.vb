@@ -145,10 +145,10 @@ Public Class frmInvoce0
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim MyEvent As String = ""
+        Dim msgerr As String = ""
 
-        ck_date(MyEvent)
-        If MyEvent = "" Then
+        ck_date(msgerr)
+        If msgerr = "" Then
             Dim msgsql As String = ""
             Dim n_id As String = ""
 
@@ -180,7 +180,7 @@ Public Class frmInvoce0
                 ShowMsg(Me, ex, Err, "", False)
             End Try
         Else
-            MsgBox_fw(MyEvent, MsgBoxStyle.OkOnly, "")
+            MsgBox_fw(msgerr, MsgBoxStyle.OkOnly, "")
         End If
     End Sub
 
@@ -211,17 +211,17 @@ Public Class frmInvoce0
     End Sub
 
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
-        Dim msgpost As String = ""
+        Dim str統一編號 As String = ""
         Dim ff As frmInvoce0E
 
         If e.RowIndex < 0 Then Exit Sub
 
         ' Column 2 is 統一編號, so the edit form is keyed by tax ID. The column order in ShowGrid's
         ' select must stay as it is.
-        msgpost = DataGridView1.Rows(e.RowIndex).Cells(2).Value.ToString
+        str統一編號 = DataGridView1.Rows(e.RowIndex).Cells(2).Value.ToString
         ff = New frmInvoce0E
         ff.Owner = Me
-        ff.txtSN.Text = msgpost
+        ff.txtSN.Text = str統一編號
         ff.ShowDialog()
     End Sub
     Private Sub BackgroundWorker2_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork

@@ -91,13 +91,13 @@ Public Class frmInvoce2
         DataGridView1.Rows.Item(index1).DefaultCellStyle.SelectionBackColor = LockColor
         DataGridView1.CurrentCell = DataGridView1.Rows.Item(index1).Cells(0)
     End Sub
-    Private Sub ShowData(ByVal acccount1 As String)
+    Private Sub ShowData(ByVal by申裝編號 As String)
         Dim dt As New DataTable()
         Dim s1 As String = ""
 
 
         s1 = ""
-        s1 = "select a.* from cardhome.dbo.EZ電子發票 a where 申裝編號='" & Replace(acccount1, "'", "''") & "'"
+        s1 = "select a.* from cardhome.dbo.EZ電子發票 a where 申裝編號='" & Replace(by申裝編號, "'", "''") & "'"
         AdoConn1.objCmd.CommandText = s1
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
         AdoConn1.objAdapt.Fill(dt)

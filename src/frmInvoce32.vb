@@ -107,12 +107,12 @@ Public Class frmInvoce32
         End If
     End Sub
 
-    Private Sub ShowData(ByVal acccount1 As String)
+    Private Sub ShowData(ByVal by申裝編號 As String)
         Dim DT As New DataTable
         Dim SQLselect As String = ""
         SQLselect = ""
         ' The lookup is keyed on 申裝編號, so the panel shows the application highlighted in the grid.
-        SQLselect = "select a.* from cardhome.dbo.EZ電子發票 a where a.申裝編號='" & Replace(acccount1, "'", "''") & "'"
+        SQLselect = "select a.* from cardhome.dbo.EZ電子發票 a where a.申裝編號='" & Replace(by申裝編號, "'", "''") & "'"
         AdoConn1.objCmd.CommandText = SQLselect
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
         AdoConn1.objAdapt.Fill(DT)
@@ -231,12 +231,12 @@ Public Class frmInvoce32
         ' Column 1 is 發票抬頭, which is quoted in the message text.
         BMSG1 = "EzTooL電子發票:【" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value.ToString & "】請至EzTooL【主畫面】【設定】最下方【電子發票申請進度】執行步驟 5. 註冊、登錄 財政部平台"
 
-        Dim checkuser As String = ""
+        Dim smsUrl As String = ""
         Dim BRstatuscode As String
         Dim BRmsgid As String
         Dim BMsg As String
         ' The phone number and the message body are URL-encoded.
-        checkuser = "http://smexpress.mitake.com.tw:9600/SmSendGet.asp" & _
+        smsUrl = "http://smexpress.mitake.com.tw:9600/SmSendGet.asp" & _
                             "?encoding=UTF8&username=YOUR_SMS_USERNAME&password=YOUR_SMS_PASSWORD" & _
                             "&dstaddr=" & System.Web.HttpUtility.UrlEncode(TextBoxCELL.Text) & "&DestName=idea&dlvtime=&vldtime=300&smbody=" & _
                             System.Web.HttpUtility.UrlEncode(BMSG1) & _
@@ -245,7 +245,7 @@ Public Class frmInvoce32
         BRmsgid = ""
         BRstatuscode = ""
         ' This reminder only sends a message and never changes the stage.
-        If sendsm(checkuser, BMsg, BRmsgid, BRstatuscode) Then
+        If sendsm(smsUrl, BMsg, BRmsgid, BRstatuscode) Then
             MsgBox_fw("傳送成功。", MsgBoxStyle.OkOnly, "")
 
         Else
@@ -325,11 +325,11 @@ Public Class frmInvoce32
 
         BMSG1 = "EzTooL電子發票:【" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value.ToString & "】請至EzTooL系統【主畫面】【設定】最下方【電子發票申請進度】執行步驟 3.申請工商憑證(數位)"
 
-        Dim checkuser As String = ""
+        Dim smsUrl As String = ""
         Dim BRstatuscode As String
         Dim BRmsgid As String
         Dim BMsg As String
-        checkuser = "http://smexpress.mitake.com.tw:9600/SmSendGet.asp" & _
+        smsUrl = "http://smexpress.mitake.com.tw:9600/SmSendGet.asp" & _
                             "?encoding=UTF8&username=YOUR_SMS_USERNAME&password=YOUR_SMS_PASSWORD" & _
                             "&dstaddr=" & System.Web.HttpUtility.UrlEncode(TextBoxCELL.Text) & "&DestName=idea&dlvtime=&vldtime=300&smbody=" & _
                             System.Web.HttpUtility.UrlEncode(BMSG1) & _
@@ -341,7 +341,7 @@ Public Class frmInvoce32
         Dim strs As String
         ' The stage moves to '2.5' only after the SMS is reported as sent. A failed send leaves
         ' the database unchanged.
-        If sendsm(checkuser, BMsg, BRmsgid, BRstatuscode) Then
+        If sendsm(smsUrl, BMsg, BRmsgid, BRstatuscode) Then
             strs = " update cardhome.dbo.EZ電子發票 set 目前步驟='2.5',摘要='請用戶申請數位憑證'" & _
                                    " where 申裝編號 ='" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString.Replace("'", "''") & "'"
             Try

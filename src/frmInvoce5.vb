@@ -96,11 +96,11 @@ Public Class frmInvoce5
         End Using
     End Sub
 
-    Private Sub ShowData(ByVal acccount1 As String)
+    Private Sub ShowData(ByVal by統一編號 As String)
         Dim sqlstr As String = ""
         Using dt1 As New DataTable
             sqlstr = ""
-            sqlstr = "select a.* from cardhome.dbo.EZ電子發票 a where a.統一編號='" & acccount1.Replace("'", "''") & "'"
+            sqlstr = "select a.* from cardhome.dbo.EZ電子發票 a where a.統一編號='" & by統一編號.Replace("'", "''") & "'"
             AdoConn1.objCmd.CommandText = sqlstr
             AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
             AdoConn1.objAdapt.Fill(dt1)

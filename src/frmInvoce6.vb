@@ -99,10 +99,10 @@ Public Class frmInvoce6
         End If
     End Sub
 
-    Private Sub ShowData(ByVal acccount1 As String)
+    Private Sub ShowData(ByVal by申裝編號 As String)
         Dim dt1 As New DataTable
         Dim str1 As String = ""
-        str1 = "select a.* from cardhome.dbo.EZ電子發票 a where a.申裝編號='" & SqlText(acccount1) & "'"
+        str1 = "select a.* from cardhome.dbo.EZ電子發票 a where a.申裝編號='" & SqlText(by申裝編號) & "'"
 
         AdoConn1.objCmd.CommandText = str1
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
@@ -182,7 +182,7 @@ Public Class frmInvoce6
 
     Private Sub PrDownSys_CloseExe_Http()
         Dim inXmlfile1 As String = ""
-        Dim XmlMsg1 As String
+        Dim unzipMsg As String
         Dim leOk As Boolean = False
         Dim new_line As String = ""
         Try
@@ -204,10 +204,10 @@ Public Class frmInvoce6
             ProgressBar1.Visible = False
             ' A failed download has been reported above; its archive is not unpacked.
             If Not leOk Then
-            ElseIf ZipFileX(str檔案暫存位置, Fun_Days.Apppath & "\EINV\", XmlMsg1) Then
+            ElseIf ZipFileX(str檔案暫存位置, Fun_Days.Apppath & "\EINV\", unzipMsg) Then
                 System.Diagnostics.Process.Start("explorer.exe", "/select, " & Fun_Days.Apppath & "\EINV\AESKEY\genKey.bat")
             Else
-                MsgBox_fw("解壓失敗" & strNewLine2 & XmlMsg1, MsgBoxStyle.OkOnly, "")
+                MsgBox_fw("解壓失敗" & strNewLine2 & unzipMsg, MsgBoxStyle.OkOnly, "")
             End If
 
         End Try

@@ -100,12 +100,12 @@ Public Class frmInvoce7
 
         End If
     End Sub
-    Private Sub ShowData(ByVal acccount1 As String)
+    Private Sub ShowData(ByVal by申裝編號 As String)
         Dim tbl As New DataTable
         Dim str As String = ""
         str = ""
         str = "select a.* from cardhome.dbo.EZ電子發票 a " & _
-            " where a.申裝編號='" & acccount1.Replace("'", "''") & "'"
+            " where a.申裝編號='" & by申裝編號.Replace("'", "''") & "'"
         AdoConn1.objCmd.CommandText = str
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
         AdoConn1.objAdapt.Fill(tbl)

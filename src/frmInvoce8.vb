@@ -114,11 +114,11 @@ Public Class frmInvoce8
 
     End Sub
 
-    Private Sub ShowData(ByVal acccount1 As String)
+    Private Sub ShowData(ByVal by申裝編號 As String)
         Dim dt3 As New DataTable
         Dim strcmd As String = ""
         strcmd = ""
-        strcmd = "select a.* from cardhome.dbo.EZ電子發票 a where a.申裝編號='" & Replace(acccount1, "'", "''") & "'"
+        strcmd = "select a.* from cardhome.dbo.EZ電子發票 a where a.申裝編號='" & Replace(by申裝編號, "'", "''") & "'"
 
         AdoConn1.objCmd.CommandText = strcmd
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd

@@ -79,12 +79,12 @@ Public Class frmInvoceB
         DataGridView1.Rows(index1).DefaultCellStyle.SelectionBackColor = LockColor
         DataGridView1.CurrentCell = DataGridView1.Rows(index1).Cells(0)
     End Sub
-    Private Sub ShowData(ByVal acccount1 As String)
+    Private Sub ShowData(ByVal by申裝編號 As String)
         Dim Mystring As String
         Dim myDT As DataTable = New DataTable
         Mystring = ""
         Mystring = "select a.* from cardhome.dbo.EZ電子發票 a where " & _
-        "a.申裝編號='" & Replace(acccount1, "'", "''") & "'"
+        "a.申裝編號='" & Replace(by申裝編號, "'", "''") & "'"
         AdoConn1.objCmd.CommandText = Mystring
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
         AdoConn1.objAdapt.Fill(myDT)

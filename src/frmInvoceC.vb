@@ -111,10 +111,10 @@ Public Class frmInvoceC
         End If
         mytmp1.Dispose()
     End Sub
-    Private Sub ShowData(ByVal acccount1 As String)
+    Private Sub ShowData(ByVal by統一編號 As String)
         Dim mytmp As New DataTable
         Dim tmpstr1 As String = ""
-        tmpstr1 = "select a.* from cardhome.dbo.EZ電子發票 a where a.統一編號='" & Replace(acccount1, "'", "''") & "'"
+        tmpstr1 = "select a.* from cardhome.dbo.EZ電子發票 a where a.統一編號='" & Replace(by統一編號, "'", "''") & "'"
         AdoConn1.objCmd.CommandText = tmpstr1
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
         AdoConn1.objAdapt.Fill(mytmp)
@@ -137,30 +137,30 @@ Public Class frmInvoceC
             MsgBox_fw("請先選取檔案!!", MsgBoxStyle.OkOnly, "")
             Exit Sub
         End If
-        Dim TmpUID As String = ""
-        Dim TmpPWD As String = ""
-        Dim TmpEncrypt As String = ""
-        Dim e2 As String = ""
+        Dim TmpUrl As String = ""
+        Dim TmpAccount As String = ""
+        Dim TmpPassword As String = ""
+        Dim errMsg As String = ""
         Try
             ' Credentials are looked up per selected location. An unselected combo gives an empty
             ' key through the & "" concatenation.
-            If Not fun_Binv.fun_電子發票參數設定(ComboWH.SelectedValue & "", TmpUID, TmpPWD, TmpEncrypt, e2) Then
-                Err.Description = e2
+            If Not fun_Binv.fun_電子發票參數設定(ComboWH.SelectedValue & "", TmpUrl, TmpAccount, TmpPassword, errMsg) Then
+                Err.Description = errMsg
                 Err.Raise(1)
             End If
-            If TmpUID.Trim = "" Or TmpPWD.Trim = "" Or TmpEncrypt.Trim = "" Then
+            If TmpUrl.Trim = "" Or TmpAccount.Trim = "" Or TmpPassword.Trim = "" Then
                 ' With PuC109 = "B" the location combo is hidden on load, so the message leaves
                 ' out the location.
                 If PuC109 = "B" Then
-                    e2 = "請先至【設定】【列印、硬體設備】【硬體設備】【發票機設定】" & vbCrLf2 & _
+                    errMsg = "請先至【設定】【列印、硬體設備】【硬體設備】【發票機設定】" & vbCrLf2 & _
                    "設置電子發票相關資訊。"
                 Else
-                    e2 = "請先至【設定】【列印、硬體設備】【硬體設備】【發票機設定】" & vbCrLf2 & _
+                    errMsg = "請先至【設定】【列印、硬體設備】【硬體設備】【發票機設定】" & vbCrLf2 & _
                    "設置電子發票相關資訊。" & vbCrLf2 & _
                    "據點:" & ComboWH.Text & ""
                 End If
 
-                Err.Description = e2
+                Err.Description = errMsg
                 Err.Raise(1)
             End If
         Catch ex As System.Exception
@@ -189,14 +189,14 @@ Public Class frmInvoceC
         cmdGetNumeric.Enabled = False
         cmdGetNumeric.Text = "請稍後..."
         Dim [myclass] As New EZInvoice.Class1
-        Dim msg11 As String = ""
-        Dim yy11 As Boolean = False
+        Dim failMsg As String = ""
+        Dim anyAdded As Boolean = False
         Try
 
             ' Row 1 is the CSV header, so data starts at row 2.
             For i = 2 To X1.ActiveSheet.UsedRange.Rows.Count
-                Dim TmpInvoiceNumber1 As String = "" '發票號碼
-                Dim TmpInvoiceNumeric1 As String = "" '發票號碼
+                Dim TmpInvoiceStart As String = "" '發票號碼
+                Dim TmpInvoiceEnd As String = "" '發票號碼
                 Dim Invoice迄 As String = ""
                 Dim InvoiceTerm As String = ""
                 Dim InvoiceType As String = ""
@@ -247,24 +247,24 @@ Public Class frmInvoceC
                 InvoiceTypeText = Trim(X1.Cells(i, 5).Value).ToUpper
                 ' Excel drops leading zeros from numeric cells, so the start and end numbers are
                 ' padded back to eight digits. For example, 1234 becomes "00001234".
-                TmpInvoiceNumber1 = Trim(X1.Cells(i, 6).Value).PadLeft(8, "0"c) '發票號碼
-                TmpInvoiceNumeric1 = Trim(X1.Cells(i, 7).Value).PadLeft(8, "0"c) '發票號碼
+                TmpInvoiceStart = Trim(X1.Cells(i, 6).Value).PadLeft(8, "0"c) '發票號碼
+                TmpInvoiceEnd = Trim(X1.Cells(i, 7).Value).PadLeft(8, "0"c) '發票號碼
 
                 If InvoiceTypeText.Trim = "" Then
                     Err.Description = "請使用!!剛剛取得下載的CSV檔案"
                     Err.Raise(1)
                 End If
-                If TmpInvoiceNumber1.Trim = "" Then
+                If TmpInvoiceStart.Trim = "" Then
                     Err.Description = "請使用!!剛剛取得下載的CSV檔案"
                     Err.Raise(1)
-                ElseIf Not IsNumeric(TmpInvoiceNumber1) Then
+                ElseIf Not IsNumeric(TmpInvoiceStart) Then
                     Err.Description = "請使用!!剛剛取得下載的CSV檔案"
                     Err.Raise(1)
                 End If
-                If TmpInvoiceNumeric1.Trim = "" Then
+                If TmpInvoiceEnd.Trim = "" Then
                     Err.Description = "請使用!!剛剛取得下載的CSV檔案"
                     Err.Raise(1)
-                ElseIf Not IsNumeric(TmpInvoiceNumeric1) Then
+                ElseIf Not IsNumeric(TmpInvoiceEnd) Then
                     Err.Description = "請使用!!剛剛取得下載的CSV檔案"
                     Err.Raise(1)
                 End If
@@ -272,24 +272,24 @@ Public Class frmInvoceC
                 ' Only a failure from the service call is caught per row. Its message is collected
                 ' and the loop moves on to the next row.
                 Try
-                    If Not [myclass].fun_Add_InvoiceNumeric(TmpUID, TmpPWD, TmpEncrypt, TmpInvoiceNumber1, TmpInvoiceNumeric1, InvoiceTypeText, InvoiceType, InvoiceTerm, e2) Then
-                        Err.Description = e2
+                    If Not [myclass].fun_Add_InvoiceNumeric(TmpUrl, TmpAccount, TmpPassword, TmpInvoiceStart, TmpInvoiceEnd, InvoiceTypeText, InvoiceType, InvoiceTerm, errMsg) Then
+                        Err.Description = errMsg
                         Err.Raise(1)
                     Else
                         ' One successful row is enough for the completion message, which also
-                        ' lists the failures collected in msg11.
-                        yy11 = True
+                        ' lists the failures collected in failMsg.
+                        anyAdded = True
                     End If
 
                 Catch ex As System.Exception
-                    msg11 &= e2 & vbCrLf
+                    failMsg &= errMsg & vbCrLf
                     Exit Try
                 End Try
             Next
-            If yy11 Then
-                MsgBox_fw("電子發票取號設定完成" & If(msg11 = "", "", vbCrLf2 & msg11), MsgBoxStyle.OkOnly, "EzTooL電子發票")
+            If anyAdded Then
+                MsgBox_fw("電子發票取號設定完成" & If(failMsg = "", "", vbCrLf2 & failMsg), MsgBoxStyle.OkOnly, "EzTooL電子發票")
             Else
-                MsgBox_fw("無資料設定成功." & vbCrLf2 & msg11, MsgBoxStyle.OkOnly, "")
+                MsgBox_fw("無資料設定成功." & vbCrLf2 & failMsg, MsgBoxStyle.OkOnly, "")
             End If
 
         Catch ex As Exception

@@ -35,7 +35,7 @@ Public Class sHelpSEL
         '要下的 Remark；後第二個參數 表示從那一支程式傳入的(只有用在不同的程式會顯示那不同的KEY值).
         '要顯示的欄位：欄位名稱、寬度、小數位數；要比對的欄位.
         Dim sGrFldDsp As String = "", cFname() As String = Nothing
-        Dim sGrFldHid() As String = Nothing
+        Dim sGrFldAlign() As String = Nothing
         Dim lGrFldNumeric() As Boolean = Nothing
         Dim lGrFldVisible() As Boolean = Nothing
         Dim iVisibleColumNum As Integer = 0
@@ -52,10 +52,10 @@ Public Class sHelpSEL
         Try
             Select Case UCase(cIn)
                 Case UCase("TBB009AC")
-                    sHelpSelTBB009AC(byFromName, cFname, sGrFldHid, lGrFldNumeric, lGrFldVisible _
+                    sHelpSelTBB009AC(byFromName, cFname, sGrFldAlign, lGrFldNumeric, lGrFldVisible _
                                     , cData1, cData2, cData3, cData4)
                 Case "TBA103" '選擇物流方式.
-                    sHelpSelTBA103(byFromName, cFname, sGrFldHid, lGrFldNumeric, lGrFldVisible _
+                    sHelpSelTBA103(byFromName, cFname, sGrFldAlign, lGrFldNumeric, lGrFldVisible _
                                    , cData1, cData2, cData3, cData4)
                 Case Else
                     Err.Description = "開發人員注意，參數送錯!!"
@@ -81,10 +81,10 @@ Public Class sHelpSEL
                     .Columns(i).HeaderText = cFname(i)
                     .Columns(i).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
                     .Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
-                    ' cStype arrives here as sGrFldHid and holds alignment codes L, R or C; a
+                    ' cStype arrives here as sGrFldAlign and holds alignment codes L, R or C; a
                     ' blank entry keeps the grid's default alignment.
-                    If Trim(sGrFldHid(i) & "") <> "" Then
-                        Select Case Trim(sGrFldHid(i) & "")
+                    If Trim(sGrFldAlign(i) & "") <> "" Then
+                        Select Case Trim(sGrFldAlign(i) & "")
                             Case "L"
                                 .Columns(i).DefaultCellStyle.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
                             Case "R"
