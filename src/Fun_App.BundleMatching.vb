@@ -298,10 +298,7 @@ Partial Module Fun_App
     End Function
     Public Function comp_add_set1(ByRef mydt2 As DataTable, ByRef mydt3 As DataTable, ByRef msgx As String) As Boolean
         Dim k, p As Integer
-        Dim msg As String = ""
         k = 0 : p = 0
-        Dim i As Integer = 0
-        Dim tx1 As String = ""
         Try
             ' Loops backwards so RemoveAt does not shift rows still to be visited. Only lines
             ' marked with pub_配對折扣 and also with pub_加購品 or pub_贈品 are removed.
@@ -338,10 +335,8 @@ Partial Module Fun_App
                                 ByRef DataGridView1 As DataGridView, ByRef DataGridView2 As DataGridView, ByRef ItemColImage As Integer, _
                                 ByRef msgx As String, ByVal by倉庫代號 As String, ByVal bydec匯率 As Decimal) As Boolean
         Dim k, p As Integer
-        Dim msg As String = ""
         Dim tbdd As DataTable
         k = 0 : p = 0
-        Dim i As Integer = 0
 
 
         ' With nothing queued, returns True without touching the database.

@@ -18,7 +18,6 @@ Partial Module Fun_App
         ' partly changed.
         Dim dt18 As New DataTable
         Dim dt19 As New DataTable
-        Dim s As String = ""
         Dim i2 As Integer = 0
         Dim i3 As Integer = 0
         Try
@@ -159,9 +158,6 @@ Partial Module Fun_App
     ''' entries and adds them. It returns False, with comp_add_set's message, when adding them fails.
     ''' </summary>
     Private Function comp_set3(ByRef mydt2 As DataTable, ByRef mydt3 As DataTable, ByRef comptb As DataTable, ByRef tbadd As DataTable, ByRef msgx As String, ByRef ComboC05 As ComboBox, ByRef DataGridView1 As DataGridView, ByRef DataGridView2 As DataGridView, ByRef ItemColImage As Integer, ByVal by倉庫代號 As String, Optional ByVal bydec匯率 As Decimal = 1D) As Boolean
-        Dim s As String = ""
-        Dim i2 As Integer = 0
-        Dim i3 As Integer = 0
         Dim b1 As Boolean
         Dim b2 As Boolean
         b1 = True
@@ -216,14 +212,6 @@ Partial Module Fun_App
     ''' DataGridView1.
     ''' </summary>
     Private Function comp_set4(ByRef mydt2 As DataTable, ByRef mydt3 As DataTable, ByRef DataGridView1 As DataGridView, ByRef DataGridView2 As DataGridView, ByVal ItemColImage As Integer, ByRef msgx As String) As Boolean
-        Dim s As String = ""
-        Dim i2 As Integer = 0
-        Dim i3 As Integer = 0
-        Dim i4 As Integer = 0
-        Dim b1 As Boolean
-        Dim b2 As Boolean
-        b1 = True
-        b2 = True
 
         Try
             subGroupDT(mydt3, DataGridView2, ItemColImage)
@@ -242,9 +230,7 @@ Partial Module Fun_App
     ''' rate; otherwise C01 is a special unit price.
     ''' </summary>
     Public Function comp_set5(ByRef mydt2 As DataTable, ByRef mydt3 As DataTable, ByRef comptb As DataTable, ByRef msgx As String) As Boolean
-        Dim s As String = ""
         Dim i2 As Integer = 0
-        Dim i3 As Integer = 0
         Dim iX As Integer = 0
         Dim s2 As String = ""
 

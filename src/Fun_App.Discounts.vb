@@ -118,9 +118,8 @@ Partial Module Fun_App
                               Optional P回覆原價關鍵 As String = ""
                               ) As Boolean
 
-        Dim msgxx, msgxx2 As String
+        Dim msgxx2 As String
         Dim i As Integer
-        msgxx = ""
 
         i = 0
         If tbd.Rows.Count = 0 Then Return False

@@ -221,9 +221,7 @@ Partial Module Fun_App
     Public Sub ini_read(ByVal msgid As String, ByRef now_times As Integer)
         Dim rn_times As Integer = 0
         Dim sn1 As String
-        Dim Keystr As String
         sn1 = "0"
-        Keystr = "0"
         If ini_rw("NOTICE", msgid, sn1, False) Then
             ' A blank stored value counts as 0. now_times is left unchanged when the read fails.
             If sn1 = "" Then
@@ -234,27 +232,21 @@ Partial Module Fun_App
         End If
     End Sub
     Public Sub ini_read(ByVal msgid As String, ByRef now_times As String)
-        Dim rn_times As String = ""
         Dim sn1 As String
-        Dim Keystr As String
         sn1 = ""
-        Keystr = ""
         ' now_times keeps its incoming value when the read fails.
         If ini_rw("NOTICE", msgid, sn1, False) Then
             now_times = sn1
         End If
     End Sub
     Public Sub ini_write(ByVal msgid As String, ByVal now_times As String)
-        Dim sn1 As String
         If ini_rw("NOTICE", msgid, now_times, True) Then
         End If
     End Sub
     Public Sub ini_inout(ByVal msgid As String, ByRef now_times As Integer)
         Dim rn_times As Integer = 0
         Dim sn1 As String
-        Dim Keystr As String
         sn1 = "0"
-        Keystr = "0"
         If ini_rw("NOTICE", msgid, sn1, False) Then
             If sn1 = "" Then
                 sn1 = "0"
@@ -278,9 +270,7 @@ Partial Module Fun_App
     Public Sub ini_ShowMsg(ByVal msgid As String, ByVal msgmemo As String, ByVal times As Integer, Optional ByVal show_times As Boolean = True)
         Dim rn_times As Integer = 0
         Dim sn1 As String
-        Dim Keystr As String
         sn1 = "0"
-        Keystr = "0"
         If ini_rw("NOTICE", msgid, sn1, False) Then
             If sn1 = "" Then
                 sn1 = "0"
@@ -422,13 +412,10 @@ Partial Module Fun_App
     Public Sub pro_find_data(ByRef tb1 As DataTable, ByVal colname As String, ByVal bt1 As String, ByVal bt2 As String, ByRef dg1 As DataGridView)
         '判斷BT1->商品代碼可含數字
         Dim i As Integer = 0
-        Dim iR As Integer = 0
-        Dim cs_text As String = ""
         If IsNumeric(bt1) And IsNumeric(bt2) Then
         Else
             Exit Sub
         End If
-        iR = 0
         For i = 0 To tb1.Rows.Count - 1
             ' An unlisted colname leaves num1 as it was, so the filter then works on old values.
             ' The table must already have a num1 column.
@@ -460,13 +447,10 @@ Partial Module Fun_App
     Public Sub pro_find_data(ByRef tb1 As DataTable, ByVal colname As String, ByVal bt1 As String, ByVal bt2 As String)
         '判斷BT1->商品代碼可含數字
         Dim i As Integer = 0
-        Dim iR As Integer = 0
-        Dim cs_text As String = ""
         If IsNumeric(bt1) And IsNumeric(bt2) Then
         Else
             Exit Sub
         End If
-        iR = 0
         For i = 0 To tb1.Rows.Count - 1
             Select Case colname
                 Case "A01"

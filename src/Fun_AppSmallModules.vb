@@ -53,11 +53,9 @@ Module Fun_App2
 
     Private Sub tax1_訂單訂金(ByRef DB As EZTSlogic.ClassDB, ByRef strTxtA01 As String, ByRef strTxtC01 As String, ByRef strTxttax2 As String, ByRef strTxtC46 As String, ByRef strTxtC49 As String, ByRef strComboA02 As String, ByRef strComboC63 As String, ByRef title1 As String)
         '訂金
-        Dim strSQL As New Text.StringBuilder
         Dim PintC0 As String
         Dim str1 As String
         PintC0 = ""
-        Dim aTable As New DataTable
         Dim ERR廠 As String = ""
 
         ' Old deposit entries for this order are removed first, so running this again does not

@@ -115,16 +115,12 @@ Public Class frmInvoce5
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim sqlstr As String
         Dim pa1 As String
-        Dim strFile1 As String
-        Dim m1 As String
         If DataGridView1.Rows.Count <= 0 Then
         Else
             pa1 = ""
             ' The customer folder is looked up by the tax ID in column 2. The CSV is stored there
             ' as "<tax ID>.csv", so every file name depends on that column's position.
             pa1 = E_PATH(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString)
-            strFile1 = ""
-            m1 = lblFile.Text.Trim.Remove(0, lblFile.Text.Trim.LastIndexOf("\") + 1)
             ' An existing "<tax ID>.csv" is kept as it is. The picked file is copied only when no
             ' such file exists yet and the path in lblFile points to a real file.
             If My.Computer.FileSystem.FileExists(pa1 & "\" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString & ".csv") = True Then

@@ -172,7 +172,6 @@ Public Class frmInvoce6
     End Sub
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
-        Dim StrAction1 As String = ""
         If My.Computer.FileSystem.FileExists(Fun_Days.Apppath & "\EINV\AESKEY\genKey.bat") Then
             System.Diagnostics.Process.Start("explorer.exe", "/select, " & Fun_Days.Apppath & "\EINV\AESKEY\genKey.bat")
         Else
@@ -181,10 +180,8 @@ Public Class frmInvoce6
     End Sub
 
     Private Sub PrDownSys_CloseExe_Http()
-        Dim inXmlfile1 As String = ""
         Dim unzipMsg As String
         Dim leOk As Boolean = False
-        Dim new_line As String = ""
         Try
 
             If My.Computer.FileSystem.FileExists(str檔案暫存位置) = True Then

@@ -120,16 +120,12 @@ Public Class frmInvoce7
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim str As String = ""
-        Dim gg As String = ""
-        Dim filepath As String = ""
         If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         ' Without a chosen image the old one is kept and the step stays as it is.
         If Not My.Computer.FileSystem.FileExists(lblFile.Text.Trim) Then
             MsgBox_fw("請先選取檔案!!", MsgBoxStyle.OkOnly, "")
             Exit Sub
         End If
-        gg = lblFile.Text.Trim
-        gg = gg.Remove(0, gg.LastIndexOf("\") + 1)
 
         Dim picpath As String = ""
         picpath = E_PATH(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString)

@@ -140,7 +140,6 @@ Public Class frmInvoce8
             MsgBox_fw("請先選取檔案!!", MsgBoxStyle.OkOnly, "")
             Exit Sub
         End If
-        Dim inifile As String = lblFile.Text.Trim.Remove(0, lblFile.Text.Trim.LastIndexOf("\") + 1)
 
         Dim EPATH As String = ""
         EPATH = E_PATH(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(2).Value.ToString)

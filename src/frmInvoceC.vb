@@ -197,7 +197,6 @@ Public Class frmInvoceC
             For i = 2 To X1.ActiveSheet.UsedRange.Rows.Count
                 Dim TmpInvoiceStart As String = "" '發票號碼
                 Dim TmpInvoiceEnd As String = "" '發票號碼
-                Dim Invoice迄 As String = ""
                 Dim InvoiceTerm As String = ""
                 Dim InvoiceType As String = ""
                 Dim InvoiceTypeText As String = ""
@@ -208,7 +207,6 @@ Public Class frmInvoceC
                 If Trim(X1.Cells(i, 1).Value) = "" Then
                     Exit For
                 End If
-                Invoice迄 = Trim(X1.Cells(i, 1).Value)
                 ' Excel may read the type as the number 7, so it is padded to "07" before the
                 ' check.
                 InvoiceType = Trim(X1.Cells(i, 2).Value).PadLeft(2, "0"c)
@@ -335,12 +333,10 @@ Public Class frmInvoceC
 
     Private Sub btnC1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnC1.Click
         Dim regString As String = ""
-        Dim str_path As String = ""
         ' This reads the folder last used for a CSV, which is saved again after a successful pick.
         ini_rw("BRASANOR", "frmInvoceC", regString, False)
         Try
             ofd = New OpenFileDialog()
-            Dim str_title As String = "*.CSV"
             If regString.Trim = "" Then
                 ofd.InitialDirectory = Application.StartupPath & "\"
             Else

@@ -34,7 +34,7 @@ Public Class sHelpSEL
 
         '要下的 Remark；後第二個參數 表示從那一支程式傳入的(只有用在不同的程式會顯示那不同的KEY值).
         '要顯示的欄位：欄位名稱、寬度、小數位數；要比對的欄位.
-        Dim sGrFldDsp As String = "", cFname() As String = Nothing
+        Dim cFname() As String = Nothing
         Dim sGrFldAlign() As String = Nothing
         Dim lGrFldNumeric() As Boolean = Nothing
         Dim lGrFldVisible() As Boolean = Nothing
