@@ -6,7 +6,7 @@ Imports System.Reflection
 ''' The vendor's flow: frmInvoce00 opened as the start opens it, each step opened by its launcher button.
 ''' </summary>
 Public Class VendorFlowTests
-    Private Const Company As String = "issue5"
+    Private Const Company As String = "vendor"
     Private Shared ReadOnly StubData As String = Environment.GetEnvironmentVariable("STUB_DATA")
 
     Public Sub New()
@@ -20,7 +20,7 @@ Public Class VendorFlowTests
     Private Shared Function NewApplication(Optional ByVal stage As String = "2", Optional ByVal mobile As String = "0912345678") As String
         Dim sn As String = "5" & (Date.Now.Ticks \ 10 Mod 10000000).ToString("0000000")
         Db.Exec("insert into cardhome.dbo.EZ電子發票 (申裝編號,企業帳號,發票抬頭,統一編號,行動電話,目前步驟,摘要) values (?,?,?,?,?,?,?)",
-                "I5-" & sn, Company, "五號測試" & sn, sn, mobile, stage, "初步審理中")
+                "V-" & sn, Company, "廠商測試" & sn, sn, mobile, stage, "初步審理中")
         If Directory.Exists(Fun_App.EINV_PATH & sn) Then Directory.Delete(Fun_App.EINV_PATH & sn, True)
         Return sn
     End Function
@@ -100,8 +100,8 @@ Public Class VendorFlowTests
             Launch(drv)
             Assert.Equal("傳送成功。" & vbLf & "傳送成功。" & vbLf & "更新成功。", drv.Said)
         End Using
-        Assert.Contains("0912345678" & vbTab & "EzTooL電子發票:【五號測試" & sn & "】請至EzTooL系統【主畫面】【設定】最下方【電子發票申請進度】執行步驟 3.申請工商憑證(數位)", StubFile("sms.log"))
-        Assert.Contains("【五號測試" & sn & "】請至EzTooL【主畫面】【設定】最下方【電子發票申請進度】執行步驟 5. 註冊、登錄 財政部平台", StubFile("sms.log"))
+        Assert.Contains("0912345678" & vbTab & "EzTooL電子發票:【廠商測試" & sn & "】請至EzTooL系統【主畫面】【設定】最下方【電子發票申請進度】執行步驟 3.申請工商憑證(數位)", StubFile("sms.log"))
+        Assert.Contains("【廠商測試" & sn & "】請至EzTooL【主畫面】【設定】最下方【電子發票申請進度】執行步驟 5. 註冊、登錄 財政部平台", StubFile("sms.log"))
         Assert.Equal("u1|p1|u2|p2|R01|4.5|Turnkey帳號核定", Row(sn, "使用者登入帳號,使用者登入密碼,傳送帳號,傳送密碼,傳送繞送代碼,目前步驟,摘要"))
     End Sub
 
@@ -124,7 +124,7 @@ Public Class VendorFlowTests
     <Fact>
     Public Sub TestNumbersStepStoresTheCsvAndMovesTo52()
         Dim sn As String = NewApplication("5")
-        Dim csv As String = Path.Combine(Path.GetTempPath(), "issue5-numbers.csv")
+        Dim csv As String = Path.Combine(Path.GetTempPath(), "vendor-numbers.csv")
         File.WriteAllText(csv, "AB,12345600,12345649" & vbCrLf)
         Using drv As New UiDriver
             InStep(Of frmInvoce5)(drv, Function(f) f.Button5,
@@ -145,7 +145,7 @@ Public Class VendorFlowTests
         Dim sn As String = NewApplication("5.2")
         Dim program As String = Fun_Days.Apppath
         ' The program's folder with its EINV folder, as installed.
-        Fun_Days.Apppath = Path.Combine(Path.GetTempPath(), "issue5-program")
+        Fun_Days.Apppath = Path.Combine(Path.GetTempPath(), "vendor-program")
         If Directory.Exists(Fun_Days.Apppath) Then Directory.Delete(Fun_Days.Apppath, True)
         Directory.CreateDirectory(Path.Combine(Fun_Days.Apppath, "EINV"))
         ServeAesKeyZip(9908427)
@@ -205,7 +205,7 @@ Public Class VendorFlowTests
     <Fact>
     Public Sub SampleStepSavesTheSampleAndStoresTheDecodedImage()
         Dim sn As String = NewApplication("5.4")
-        Dim png As String = Path.Combine(Path.GetTempPath(), "issue5-decoded.png")
+        Dim png As String = Path.Combine(Path.GetTempPath(), "vendor-decoded.png")
         File.WriteAllBytes(png, {137, 80, 78, 71, 13, 10, 26, 10})
         Dim afterSample As String = ""
         Using drv As New UiDriver
@@ -230,7 +230,7 @@ Public Class VendorFlowTests
     <Fact>
     Public Sub InvoiceTestStepStoresTheReportAndItsSmsMovesTo58()
         Dim sn As String = NewApplication("5.6", "0987654321")
-        Dim docx As String = Path.Combine(Path.GetTempPath(), "issue5-Turnkey.docx")
+        Dim docx As String = Path.Combine(Path.GetTempPath(), "vendor-Turnkey.docx")
         File.WriteAllText(docx, "self-check report")
         Dim afterReport As String = ""
         Using drv As New UiDriver
@@ -248,7 +248,7 @@ Public Class VendorFlowTests
         End Using
         Assert.Equal("5.7|發票列印自我檢測", afterReport)
         Assert.Equal("self-check report", File.ReadAllText(Fun_App.EINV_PATH & sn & "/" & sn & "Turnkey.docx"))
-        Assert.Contains("0987654321" & vbTab & "EzTooL電子發票:【五號測試" & sn & "】請至EzTooL系統【主畫面】【設定】最下方【電子發票申請進度】執行步驟 6.申請正式字軌", StubFile("sms.log"))
+        Assert.Contains("0987654321" & vbTab & "EzTooL電子發票:【廠商測試" & sn & "】請至EzTooL系統【主畫面】【設定】最下方【電子發票申請進度】執行步驟 6.申請正式字軌", StubFile("sms.log"))
         Assert.Equal("5.8|請用戶將文件列印送件", Row(sn, "目前步驟,摘要"))
     End Sub
 
@@ -287,7 +287,7 @@ Public Class VendorFlowTests
                                   End Sub)
             Launch(drv)
         End Using
-        Assert.Equal(saved.Select(Function(sn) sn & " 五號測試" & sn & " 登錄完成"), shown)
+        Assert.Equal(saved.Select(Function(sn) sn & " 廠商測試" & sn & " 登錄完成"), shown)
     End Sub
 
     <Fact>
@@ -343,7 +343,7 @@ Public Class VendorFlowTests
                                        s.TextBoxKEY.Text = a
                                        s.Button2.PerformClick()
                                        byKeyword = GridTaxIds(s.DataGridView1)
-                                       s.TextBoxKEY.Text = "五號測試"
+                                       s.TextBoxKEY.Text = "廠商測試"
                                        s.ComboINV.SelectedValue = "4.5"
                                        s.Button2.PerformClick()
                                        byStage = GridTaxIds(s.DataGridView1)
@@ -359,7 +359,7 @@ Public Class VendorFlowTests
         Dim sn As String = NewApplication("4")
         Db.Exec("update cardhome.dbo.EZ電子發票 set 使用者登入帳號='first',AESKEY='AAAA',發票樣章='**first' where 統一編號=?", sn)
         Db.Exec("insert into cardhome.dbo.EZ電子發票 (申裝編號,企業帳號,發票抬頭,統一編號,行動電話,目前步驟,使用者登入帳號,AESKEY,發票樣章) values (?,?,?,?,?,?,?,?,?)",
-                "I5-" & sn & "b", Company, "五號分店" & sn, sn, "0922222222", "4", "second", "BBBB", "**second")
+                "V-" & sn & "b", Company, "廠商分店" & sn, sn, "0922222222", "4", "second", "BBBB", "**second")
         Dim shown As New List(Of String)
         Dim both = Sub(grid As DataGridView, panel As Func(Of String))
                        For i As Integer = 0 To 1
@@ -400,7 +400,7 @@ Public Class VendorFlowTests
     <Fact>
     Public Sub ASaveThatFailsIsReportedAndLeavesTheStage()
         Dim sn As String = NewApplication("4")
-        Dim chosen As String = Path.Combine(Path.GetTempPath(), "issue5-chosen.png")
+        Dim chosen As String = Path.Combine(Path.GetTempPath(), "vendor-chosen.png")
         File.WriteAllBytes(chosen, {137, 80, 78, 71, 13, 10, 26, 10})
         ' Each save runs while the database connection is lost.
         Dim lost = Sub(save As Action)
@@ -460,7 +460,7 @@ Public Class VendorFlowTests
 
     <Fact>
     Public Sub WithNoApplicationFoundTheStepButtonsDoNothing()
-        Dim chosen As String = Path.Combine(Path.GetTempPath(), "issue5-chosen.png")
+        Dim chosen As String = Path.Combine(Path.GetTempPath(), "vendor-chosen.png")
         File.WriteAllBytes(chosen, {137, 80, 78, 71, 13, 10, 26, 10})
         Dim failed As New List(Of String)
         Dim press = Sub(click As Action)
