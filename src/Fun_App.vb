@@ -155,11 +155,11 @@ Partial Module Fun_App
         Dim TargetFile As String = dir1 & "\" & filename1
         Try
             M_WebClient.DownloadFile(http1, TargetFile)
-            M_WebClient.Dispose()
             Return True
         Catch ex As Exception
-            M_WebClient.Dispose()
             Return False
+        Finally
+            M_WebClient.Dispose()
         End Try
     End Function
     ''' <summary>
